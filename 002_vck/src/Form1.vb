@@ -1,0 +1,315 @@
+Imports System.IO
+Imports System.Net
+
+''' <summary>
+''' メインフォーム
+''' </summary>
+Public Class Form1
+    ''' <summary>アプリケーション名</summary>
+    Public Const APPNAME As String = "バージョンチェック"
+
+    Dim currentversion As String = ""
+    Dim software As String = ""
+    Dim newversion As String = ""
+    Dim newdate As String = ""
+    Dim filesize As String = ""
+    Dim filesizeNum As Integer = 0
+    Dim downurl As String = ""
+    Dim filename As String = ""
+    Dim processname As String = ""
+
+    ''' <summary>
+    ''' 起動時処理
+    ''' </summary>
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ProgressBar1.Visible = False
+
+        '改行,スペース、水平タブ、復帰、改ページの除去用
+        Dim charsToTrim() As Char = {Chr(13), Chr(10), Chr(9), Chr(32)}
+
+        Dim arg(10) As String
+        Dim argMin(10) As String
+        Dim i As Integer
+
+        i = 0
+
+        For Each s As String In My.Application.CommandLineArgs
+            If s = "end" Then Exit For
+
+            Dim index As Integer = s.IndexOf("=")
+            If index <> -1 Then
+                arg(i) = s.Substring(0, index).Trim(charsToTrim)
+                argMin(i) = s.Substring(index + 1).Trim(charsToTrim)
+                i += 1
+            End If
+        Next
+
+        '単独では起動できない
+        If i < 2 Then
+            MessageBox.Show(Me, "単独では起動できません", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
+            Exit Sub
+        End If
+
+        Dim paracnt As Integer = 0
+
+        For m As Integer = 0 To i - 1
+            Select Case arg(m)
+                Case "currentversion"
+                    currentversion = argMin(m)
+                    paracnt += 1
+                Case "software"
+                    software = argMin(m)
+                    paracnt += 1
+                Case "newversion"
+                    newversion = argMin(m)
+                    paracnt += 1
+                Case "newdate"
+                    newdate = argMin(m)
+                    paracnt += 1
+                Case "filesize"
+                    filesize = argMin(m)
+                    filesizeNum = integerVal(filesize)
+                    paracnt += 1
+                Case "downurl"
+                    downurl = argMin(m)
+                    paracnt += 1
+                Case "filename"
+                    filename = argMin(m)
+                    paracnt += 1
+                Case "processname"
+                    processname = argMin(m)
+                    paracnt += 1
+            End Select
+        Next
+
+        LabelSoftware.Text = software & "の新しいバージョンが見つかりました"
+        LabelCurrentversion.Text = "現在のバージョン: " & currentversion
+        LabelNewversion.Text = "新しいバージョン: " & newversion & " (" & newdate & ")"
+        LabelFilesize.Text = "ファイルサイズ: " & filesizeNum.ToString("#,##0") & " (" & (filesizeNum / 1000000).ToString("0.0") & "MB)"
+
+        Me.LabelProgress.Text = "  "
+
+        If paracnt < 8 Then
+            MessageBox.Show(Me, "パラメータエラーです", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
+            Exit Sub
+        End If
+
+        Me.TopMost = True
+    End Sub
+
+    ''' <summary>
+    ''' OKボタンクリック
+    ''' </summary>
+    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
+
+        ButtonOK.Enabled = False
+        ButtonNG.Enabled = False
+        ButtonOK.Visible = False
+        ButtonNG.Visible = False
+
+        Dim ps() As Process
+        ps = Process.GetProcessesByName(processname)
+
+        For Each p As Process In ps
+            p.CloseMainWindow()
+            Application.DoEvents()
+        Next
+
+        Me.LabelProgress.Text = processname & "の終了処理中(1)"
+        stopwatchDoevent(1000)
+
+        Me.LabelProgress.Text = processname & "の終了処理中(2)"
+        stopwatchDoevent(1000)
+
+        ps = Process.GetProcessesByName(processname)
+        For Each p As Process In ps
+            p.Kill()
+            Application.DoEvents()
+        Next
+
+        Me.LabelProgress.Text = processname & "の終了処理中(3)"
+        stopwatchDoevent(1000)
+
+        Me.LabelProgress.Text = processname & "の終了処理中(4)"
+        stopwatchDoevent(1000)
+
+        Me.LabelProgress.Text = processname & "の終了処理中(5)"
+        stopwatchDoevent(1000)
+
+        '終了できれば正常に終了しているはず。psの数が1つでもあれば正常に終了できていない
+        ps = Process.GetProcessesByName(processname)
+        For Each p As Process In ps
+            MessageBox.Show(Me, processname & "を終了できませんでした。手動で終了させてから再度実行して下さい。", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+            ButtonOK.Visible = True
+            ButtonNG.Visible = True
+            ButtonOK.Enabled = True
+            ButtonNG.Enabled = True
+            Exit Sub
+        Next
+
+        Me.ProgressBar1.Visible = True
+        Me.ProgressBar1.Minimum = 0
+        Me.ProgressBar1.Maximum = filesizeNum
+        Me.ProgressBar1.Value = 0
+
+        If System.Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable() = True Then
+            Dim temporalyFile As String = System.IO.Directory.GetCurrentDirectory & "\tmp00000.dat"
+            Try
+                'WebRequestの作成
+                Dim objWebReq As HttpWebRequest = CType(WebRequest.Create(downurl), HttpWebRequest)
+                'WebResponseの取得
+                Dim objWebRes As HttpWebResponse = CType(objWebReq.GetResponse(), HttpWebResponse)
+                'Responseストリームの取得
+                Dim mReceiveStream As Stream = objWebRes.GetResponseStream()
+                'ローカルファイルストリームを作成する
+                Dim mFileStream As New FileStream(temporalyFile, FileMode.Create, FileAccess.Write)
+                'Responseの内容をコピーするためのバッファ
+                Dim recvBuffer As Byte() = New Byte(1024 - 1) {}
+                Dim ret As Integer = 0
+                'ファイルのダウンロード
+                Dim totalRecv As Integer = 0
+
+                While 1 = 1
+                    'ファイルをダウンロードしてローカルファイルに書き込む
+                    ret = mReceiveStream.Read(recvBuffer, 0, recvBuffer.Length)
+                    If ret = 0 Then
+                        '終了
+                        Exit While
+                    End If
+                    mFileStream.Write(recvBuffer, 0, ret)
+
+                    'ダウンロードしたバイト数を記録
+                    totalRecv += ret
+                    Me.LabelProgress.Text = totalRecv.ToString("#,##0") & " / " & filesizeNum.ToString("#,##0")
+                    If totalRecv < filesizeNum Then
+                        Me.ProgressBar1.Value = totalRecv
+                    End If
+                    Application.DoEvents()
+                End While
+
+                mFileStream.Close()
+                mReceiveStream.Close()
+
+                Me.LabelProgress.Text = totalRecv.ToString("#,##0") & " / " & totalRecv.ToString("#,##0")
+                Me.ProgressBar1.Value = filesizeNum
+                Application.DoEvents()
+
+
+                If System.IO.File.Exists(System.IO.Directory.GetCurrentDirectory & "\tmp00001.dat") = True Then
+                    System.IO.File.Delete(System.IO.Directory.GetCurrentDirectory & "\tmp00001.dat")
+                End If
+                System.IO.File.Move(System.IO.Directory.GetCurrentDirectory & "\" & filename, System.IO.Directory.GetCurrentDirectory & "\tmp00001.dat")
+                System.IO.File.Move(System.IO.Directory.GetCurrentDirectory & "\tmp00000.dat", System.IO.Directory.GetCurrentDirectory & "\" & filename)
+
+                MessageBox.Show(Me, "アップデートが終了しました。", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+                System.Diagnostics.Process.Start(System.IO.Directory.GetCurrentDirectory & "\" & filename)
+
+            Catch ex As Exception
+                MessageBox.Show(Me, ex.Message, APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
+        Else
+            MessageBox.Show(Me, "ファイルアップデートするにはインターネットに接続されている必要があります。", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End If
+
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' NGボタンクリック
+    ''' </summary>
+    Private Sub ButtonNG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNG.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' 文字列が数字だけだったらそれを数値に変換して返す
+    ''' </summary>
+    ''' <param name="stTarget">対象となる文字列</param>
+    ''' <returns>数字だけだったら数値、それ以外は0を返す</returns>
+    Private Function integerVal(ByVal stTarget As String) As Integer
+        If stTarget Is Nothing OrElse stTarget = "" Then
+            Return 0
+        End If
+
+        Dim nLength As Integer = stTarget.Length
+        Dim i As Integer
+
+        For i = 0 To nLength - 1
+            Select Case stTarget.Chars(i)
+                Case " "c, "　"c, ControlChars.Tab, _
+                     ControlChars.Cr, ControlChars.Lf
+                    Continue For
+            End Select
+            Exit For
+        Next
+        If i >= nLength Then
+            Return 0
+        End If
+
+        Dim bMinus As Boolean
+        Select Case stTarget.Chars(i)
+            Case "-"c
+                bMinus = True
+                i += 1
+            Case "+"c
+                i += 1
+        End Select
+
+        Dim n As Integer = 0
+        Dim val As Double = 0
+        Dim ch As Char
+        While i < nLength
+            ch = stTarget.Chars(i)
+
+            Select Case ch
+                Case " "c, "　"c, ControlChars.Tab, _
+                     ControlChars.Cr, ControlChars.Lf
+                    i += 1
+                Case "0"c
+                    i += 1
+                    If n Then
+                        n += 1
+                        val = val * 10 + [Double].Parse(ch.ToString())
+                    End If
+                Case "1"c To "9"c
+                    i += 1
+                    n += 1
+                    val = val * 10 + [Double].Parse(ch.ToString())
+                Case Else
+                    Exit While
+            End Select
+        End While
+
+        If [Double].IsInfinity(val) Then
+            Return 0
+        End If
+
+        If bMinus Then
+            Return CInt(-val)
+        End If
+
+        Return CInt(val)
+    End Function
+
+
+    ''' <summary>
+    ''' 指定時間処理を停止してDoEvent処理を行う
+    ''' </summary>
+    ''' <param name="num">m秒数</param>
+    Private Sub stopwatchDoevent(ByVal num As Integer)
+        Dim sw As New System.Diagnostics.Stopwatch
+        Do
+            sw.Start()
+            Application.DoEvents()
+            System.Threading.Thread.Sleep(10)
+            sw.Stop()
+        Loop While sw.ElapsedMilliseconds <= num
+        sw = Nothing
+    End Sub
+
+End Class

@@ -1,0 +1,3 @@
+Public Class FormAddIn
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FormStrPanel
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FormSurvey
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class FormTimer
+    Inherits Form
+End Class

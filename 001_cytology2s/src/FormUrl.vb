@@ -1,0 +1,3 @@
+Public Class FormUrl
+    Inherits Form
+End Class

@@ -90,6 +90,8 @@ Public Class Form1
 		' cleanup and directory creation so the first instance is not disturbed.
 		If process.Length > 1 Then executedFlag = True
 
+		'システムの一時ファイルフォルダーにアプリケーションが仮で使用するディレクトリ作る
+		makeTmpDirectory()
 		'クラッシュで一時ファイルが削除されていない場合に備えてここで一時ファイルを削除する
 		If Not executedFlag Then
 			' Runs only in the first instance, so temp files still in use by another running
@@ -101,8 +103,6 @@ Public Class Form1
 		My.Settings.Reload()
 		'ユーザードキュメントフォルダにアドインディレクトリーが無ければ作る
 		makeaddInDirectory()
-		'システムの一時ファイルフォルダーにアプリケーションが仮で使用するディレクトリ作る
-		makeTmpDirectory()
 		initial = New C_initial
 		initial.Load(initial)
 		'ブラウザーエンジン0:Trident,1:Gecko,2:WebKitの設定

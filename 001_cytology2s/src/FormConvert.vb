@@ -34,7 +34,7 @@ Friend Class FormConvert
 					' The picture is loaded from a copy because a Bitmap keeps its source file
 					' locked while in use, which leaves the chosen file free.
 					File.Copy(sPath, tmpbmp)
-					PictureBoxBmp.Image = New Bitmap(tmpbmp)
+					PictureBoxBmp.Image = New Bitmap(New FileStream(tmpbmp, FileMode.Open, FileAccess.Read))
 				Catch ex As Exception
 					MessageBox.Show(Me, sPath & " が開けませんでした" & Chr(13) & Chr(10) & ex.Message, "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Error)
 				End Try

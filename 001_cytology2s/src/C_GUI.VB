@@ -429,7 +429,7 @@ Public Class C_VersionCheck
                                        + "バージョンアップしますか?" _
                                        , "サイトロジー2S", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                         'VERSION UP
-                        Dim vckPath As String = System.IO.Directory.GetCurrentDirectory() & "\vck.exe"
+                        Dim vckPath As String = System.IO.Path.Combine(System.IO.Directory.GetCurrentDirectory(), "vck.exe")
                         Process.Start(vckPath, "currentversion=" + Application.ProductVersion + " " _
                                       + aryResult(0) + " " _
                                       + aryResult(1) + " " _

@@ -111,7 +111,7 @@ Public Class Form1
         ButtonNG.Visible = False
 
         Dim ps() As Process
-        ps = Process.GetProcessesByName(processname)
+        ps = getProcessesByName(processname)
 
         For Each p As Process In ps
             p.CloseMainWindow()
@@ -124,7 +124,7 @@ Public Class Form1
         Me.LabelProgress.Text = processname & "の終了処理中(2)"
         stopwatchDoevent(1000)
 
-        ps = Process.GetProcessesByName(processname)
+        ps = getProcessesByName(processname)
         For Each p As Process In ps
             p.Kill()
             Application.DoEvents()
@@ -140,7 +140,7 @@ Public Class Form1
         stopwatchDoevent(1000)
 
         '終了できれば正常に終了しているはず。psの数が1つでもあれば正常に終了できていない
-        ps = Process.GetProcessesByName(processname)
+        ps = getProcessesByName(processname)
         For Each p As Process In ps
             MessageBox.Show(Me, processname & "を終了できませんでした。手動で終了させてから再度実行して下さい。", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -207,7 +207,7 @@ Public Class Form1
 
                 MessageBox.Show(Me, "アップデートが終了しました。", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                System.Diagnostics.Process.Start(System.IO.Directory.GetCurrentDirectory & "\" & filename)
+                System.Diagnostics.Process.Start(System.IO.Path.Combine(System.IO.Directory.GetCurrentDirectory, filename))
 
             Catch ex As Exception
                 MessageBox.Show(Me, ex.Message, APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -296,6 +296,27 @@ Public Class Form1
         Return CInt(val)
     End Function
 
+
+    ''' <summary>
+    ''' 名前でプロセスを探す (Mono では「mono 名前.exe」で起動したプロセスは名前が mono-sgen になるので、/proc のコマンドラインの exe 名でも探す)
+    ''' </summary>
+    ''' <param name="name">プロセス名</param>
+    ''' <returns>見つかったプロセス</returns>
+    Private Function getProcessesByName(ByVal name As String) As Process()
+        Dim ps As New List(Of Process)(Process.GetProcessesByName(name))
+        For Each p As Process In Process.GetProcesses()
+            Try
+                For Each s As String In File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(Chr(0))
+                    If s.EndsWith(".exe") Then
+                        If Path.GetFileNameWithoutExtension(s) = name Then ps.Add(p)
+                        Exit For
+                    End If
+                Next
+            Catch ex As Exception
+            End Try
+        Next
+        Return ps.ToArray
+    End Function
 
     ''' <summary>
     ''' 指定時間処理を停止してDoEvent処理を行う

@@ -5,6 +5,7 @@ top=$(cd "$(dirname "$0")/.." && pwd)
 cd "$top"
 dotnet build 001_cytology2s/src/cytology2s.vbproj -nologo -v q || exit 1
 dotnet build 002_vck/src/vck.vbproj -nologo -v q || exit 1
+dotnet build stubs/versionserver/versionserver.vbproj -nologo -v q || exit 1
 dotnet build tests/cytology2s.Tests/cytology2s.Tests.vbproj -nologo -v q || exit 1
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:97

@@ -59,7 +59,8 @@ Module VersionServer
             Dim qSoftware As String = queryValue(query, "software")
             Dim qVersion As String = queryValue(query, "version")
             Dim body As String = "0"
-            If qSoftware = software AndAlso New Version(qVersion) < New Version(newversion) Then
+            '情報バージョンの「+ビルド情報」は比べない
+            If qSoftware = software AndAlso New Version(qVersion.Split("+"c)(0)) < New Version(newversion.Split("+"c)(0)) Then
                 body = "software=" & software & vbLf _
                      & "newversion=" & newversion & vbLf _
                      & "newdate=" & newdate & vbLf _

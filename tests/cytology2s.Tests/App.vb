@@ -7,6 +7,7 @@ Imports System.IO
 Public Module App
     Public ReadOnly Documents As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "/lorlatra/cytology2s"
     Public ReadOnly TempFolder As String = Path.GetTempPath() & "lorlatra/cytology2s"
+    Public ReadOnly Top As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(App).Assembly.Location), "../../../../.."))
     Public Const StartLeft As Integer = 40
     Public Const StartTop As Integer = 30
 

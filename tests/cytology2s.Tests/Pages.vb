@@ -2,12 +2,13 @@ Imports System.Net
 Imports System.Threading
 
 ''' <summary>
-''' Pages served on 127.0.0.1: /name answers a page titled "name page", and the User-Agent of
-''' each request is kept.
+''' Pages served on 127.0.0.1: /name answers the bytes put in Files under that name, else a page
+''' titled "name page"; the User-Agent of each request is kept.
 ''' </summary>
 Public Module Pages
     Public ReadOnly Requests As New List(Of String)
     Public ReadOnly Agents As New List(Of String)
+    Public ReadOnly Files As New Dictionary(Of String, Byte())
     Private ReadOnly listener As HttpListener = start()
     Private port As Integer
 
@@ -30,8 +31,11 @@ Public Module Pages
                                         Requests.Add(name)
                                         Agents.Add(c.Request.UserAgent)
                                     End SyncLock
-                                    Dim body As Byte() = Text.Encoding.UTF8.GetBytes("<html><head><title>" & name & " page</title></head><body><p>" & name & "</p></body></html>")
-                                    c.Response.ContentType = "text/html; charset=utf-8"
+                                    Dim body As Byte() = Nothing
+                                    If Not Files.TryGetValue(name, body) Then
+                                        body = Text.Encoding.UTF8.GetBytes("<html><head><title>" & name & " page</title></head><body><p>" & name & "</p></body></html>")
+                                        c.Response.ContentType = "text/html; charset=utf-8"
+                                    End If
                                     c.Response.OutputStream.Write(body, 0, body.Length)
                                     c.Response.Close()
                                 End While

@@ -454,7 +454,10 @@ Public Class Form1
 		' so it never becomes current.
 		If e.TabPage.Text = "+" Then
 			e.Cancel = True
+			Dim count As Integer = TabControl1.TabCount
 			tabPageAdd()
+			' Mono puts the old index back after a cancelled Selecting, so the new page is selected again once this event is over.
+			If TabControl1.TabCount > count Then Me.BeginInvoke(New MethodInvoker(Sub() TabControl1.SelectedIndex = TabControl1.TabCount - 2))
 		End If
 	End Sub
 

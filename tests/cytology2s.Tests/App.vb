@@ -25,6 +25,15 @@ Public Module App
         Return f
     End Function
 
+    ''' <summary>Exits the program and writes the engine into init.xml for the next start.</summary>
+    Public Sub Restart(ByVal engine As Integer)
+        Dim f As cytology2s.Form1 = Main()
+        f.Close()
+        WaitFor(Function() f.IsDisposed)
+        Dim init As String = File.ReadAllText(Documents & "/init.xml")
+        File.WriteAllText(Documents & "/init.xml", Text.RegularExpressions.Regex.Replace(init, "<e_settingRenderEngine>\d</e_settingRenderEngine>", "<e_settingRenderEngine>" & engine & "</e_settingRenderEngine>"))
+    End Sub
+
     ''' <summary>Selects the tab of a slot, as a click on it does, and returns the slot.</summary>
     Public Function SelectSlot(ByVal f As cytology2s.Form1, ByVal slot As Integer) As Integer
         Dim other As Integer = If(f.webTab(slot) = 0, 1, 0)

@@ -74,6 +74,25 @@ Public Module Ui
         Return texts
     End Function
 
+    ''' <summary>Runs the action; once the dialog it opens is shown, onShown works in it.</summary>
+    Public Sub WithDialog(ByVal dialog As Form, ByVal onShown As Action, ByVal action As Action)
+        Dim done As Boolean = False
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   If Not done AndAlso dialog.Visible Then
+                                       done = True
+                                       onShown()
+                                   End If
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+        Assert.True(done, "the dialog was not shown")
+    End Sub
+
     ''' <summary>Calls a non-public method of the program, as its own event wiring does.</summary>
     Public Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())

@@ -22,17 +22,15 @@ Public Class ClientHwnd
         Next
     End Sub
 
-    '文字列を送る
+    '文字列を送る(MonoのSendKeysはShiftの要る記号や{}で囲んだ記号を打てないので、1文字ずつWM_CHARとして渡す)
     Public Sub PostText(ByVal s As String)
-        Dim keys As New System.Text.StringBuilder
+        If target Is Nothing OrElse target.IsDisposed Then Exit Sub
+        target.FindForm().Activate()
+        target.Focus()
+        Dim wndProc As System.Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
         For Each c As Char In s
-            If "+^%~(){}[]".IndexOf(c) >= 0 Then
-                keys.Append("{").Append(c).Append("}")
-            Else
-                keys.Append(c)
-            End If
+            wndProc.Invoke(target, New Object() {Message.Create(target.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
         Next
-        send(keys.ToString())
     End Sub
 
     'キーを送る

@@ -3,7 +3,8 @@
 set -e
 here=$(cd "$(dirname "$0")" && pwd)
 export PATH="$here/stubs:$PATH" MONO_IOMAP=all
-# Engine 0 (IE) can't run here: a first start gets the settings resetInit makes, with the Gecko stand-in.
+# Engine 0 (IE) can't run here: a first start gets the settings resetInit makes, with the Gecko
+# stand-in, and buttons of the text-input window 22 high (Mono's font draws no caption in 20).
 init="$HOME/lorlatra/cytology2s/init.xml"
 if [ ! -f "$init" ]; then
   mkdir -p "$(dirname "$init")"
@@ -15,7 +16,7 @@ if [ ! -f "$init" ]; then
   <e_strPanelTopmost>true</e_strPanelTopmost>
   <e_strPanelButtonsize>true</e_strPanelButtonsize>
   <e_strPanelButtonsizeW>70</e_strPanelButtonsizeW>
-  <e_strPanelButtonsizeH>20</e_strPanelButtonsizeH>
+  <e_strPanelButtonsizeH>22</e_strPanelButtonsizeH>
   <e_settingRenderEngine>1</e_settingRenderEngine>
 </C_initial>
 XML

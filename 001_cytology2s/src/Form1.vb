@@ -522,6 +522,9 @@ Public Class Form1
 		' Handlers are detached before webTab.Minus so the removed controls no longer call into
 		' this form.
 		webTab.Minus(c, tbIndex)
+		' Windows selects the first page once the selected one is removed; Mono shows none.
+		TabControl1.SelectedIndex = 0
+		TabControl1.SelectedTab.Show()
 	End Sub
 
 	'Documentロード終了時処理

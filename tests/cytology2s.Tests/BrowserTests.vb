@@ -70,6 +70,7 @@ Public Class BrowserTests
                    Next
                    Assert.Equal(1, f.webTab.TabCount)
                    Assert.Equal(2, f.TabControl1.TabPages.Count)
+                   Assert.True(f.TabControl1.TabPages(0).Visible)
                End Sub)
     End Sub
 

@@ -24,6 +24,14 @@ Public Class ClientHwnd
 
     '文字列を送る
     Public Sub PostText(ByVal s As String)
+        ' Mono's SendKeys types shifted signs unshifted (":" as ";") and rejects "{{}", so a text
+        ' box gets the text at its caret, as typing puts it.
+        If TypeOf target Is TextBoxBase AndAlso Not target.IsDisposed Then
+            target.FindForm().Activate()
+            target.Focus()
+            CType(target, TextBoxBase).SelectedText = s
+            Exit Sub
+        End If
         Dim keys As New System.Text.StringBuilder
         For Each c As Char In s
             If "+^%~(){}[]".IndexOf(c) >= 0 Then

@@ -1296,6 +1296,11 @@ Public Class Form1
 					ToolStrip3 = Nothing
 				End If
 		End Select
+		' Mono's ToolStripPanel ignores Join's place and lines its strips up in the order they were
+		' added, so ToolStrip3 is added again after the new ToolStrip2, and both are placed here.
+		If ToolStrip3 IsNot Nothing Then ToolStripContainer1.TopToolStripPanel.Controls.Remove(ToolStrip3) : ToolStripContainer1.TopToolStripPanel.Controls.Add(ToolStrip3)
+		If ToolStrip2 IsNot Nothing Then ToolStrip2.Location = New Point(ToolStrip1.Width + 3, 0)
+		If ToolStrip3 IsNot Nothing Then ToolStrip3.Location = New Point(ToolStrip2.Right + 3, 0)
 		' Lets the strip repaint before the blocking compile or add-in call that follows.
 		Application.DoEvents()
 	End Sub
@@ -1337,6 +1342,8 @@ Public Class Form1
 		ElseIf tsItem.GetType.Equals(GetType(System.Windows.Forms.ToolStripProgressBar)) Then
 			My.Forms.Form1.ToolStrip3.Items.Add(CType(tsItem, ToolStripProgressBar))
 		End If
+		' Mono does not grow an auto-sized ToolStrip in a ToolStripPanel as items are added.
+		My.Forms.Form1.ToolStrip3.Size = My.Forms.Form1.ToolStrip3.GetPreferredSize(Size.Empty)
 	End Sub
 
 	Private Delegate Sub addInMenuRemoveDelegate()

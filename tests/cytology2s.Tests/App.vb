@@ -8,15 +8,13 @@ Public Module App
     Public ReadOnly Documents As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "/lorlatra/cytology2s"
     Public ReadOnly TempFolder As String = Path.GetTempPath() & "lorlatra/cytology2s"
     Public ReadOnly Top As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(App).Assembly.Location), "../../../../.."))
-    Public Const StartLeft As Integer = 40
-    Public Const StartTop As Integer = 30
 
     Public Function Main() As cytology2s.Form1
         Dim f As cytology2s.Form1 = cytology2s.My.MyProject.Forms.Form1
         If Not f.Visible Then
             Directory.CreateDirectory(Documents & "/addin")
             If Not File.Exists(Documents & "/init.xml") Then
-                File.WriteAllText(Documents & "/init.xml", "<?xml version=""1.0""?><C_initial><e_top>" & StartTop & "</e_top><e_left>" & StartLeft & "</e_left>" &
+                File.WriteAllText(Documents & "/init.xml", "<?xml version=""1.0""?><C_initial><e_top>30</e_top><e_left>40</e_left>" &
                                   "<e_width>900</e_width><e_height>600</e_height><e_settingRenderEngine>1</e_settingRenderEngine></C_initial>")
             End If
             f.Show()

@@ -5,16 +5,20 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub Start_opens_one_tab_and_plus_at_the_saved_place_and_clears_logged_temp_files()
-        Directory.CreateDirectory(App.TempFolder)
         Dim leftover As String = App.TempFolder & "/tmp-left-over.bmp"
-        File.WriteAllText(leftover, "x")
-        File.WriteAllText(App.TempFolder & "/cytology2s_tmpfilelog.txt", leftover & vbLf)
         Ui.Run(Sub()
+                   App.Restart(1)
+                   Dim init As String = File.ReadAllText(App.Documents & "/init.xml")
+                   init = Text.RegularExpressions.Regex.Replace(init, "<e_left>-?\d+</e_left>", "<e_left>40</e_left>")
+                   File.WriteAllText(App.Documents & "/init.xml", Text.RegularExpressions.Regex.Replace(init, "<e_top>-?\d+</e_top>", "<e_top>30</e_top>"))
+                   Directory.CreateDirectory(App.TempFolder)
+                   File.WriteAllText(leftover, "x")
+                   File.WriteAllText(App.TempFolder & "/cytology2s_tmpfilelog.txt", leftover & vbLf)
                    Dim f As cytology2s.Form1 = App.Main()
-                   Assert.Equal("+", f.TabControl1.TabPages(f.TabControl1.TabPages.Count - 1).Text)
-                   Assert.True(f.webTab.TabCount >= 1)
-                   Assert.Equal(App.StartLeft, f.Left)
-                   Assert.Equal(App.StartTop, f.Top)
+                   Assert.Equal(2, f.TabControl1.TabPages.Count)
+                   Assert.Equal("+", f.TabControl1.TabPages(1).Text)
+                   Assert.Equal(40, f.Left)
+                   Assert.Equal(30, f.Top)
                End Sub)
         Assert.False(File.Exists(leftover))
     End Sub

@@ -39,11 +39,8 @@ Namespace Gecko
     End Class
 
     Public Class GeckoElement
-        Private ReadOnly attributes As New Dictionary(Of String, String)
-
+        ''' <summary>The body has no attributes.</summary>
         Public Function GetAttribute(ByVal name As String) As String
-            Dim value As String = Nothing
-            If attributes.TryGetValue(name, value) Then Return value
             Return ""
         End Function
     End Class

@@ -24,9 +24,7 @@ Public Class ClientHwnd
 
     '文字列を送る(MonoのSendKeysはShiftの要る記号や{}で囲んだ記号を打てないので、1文字ずつWM_CHARとして渡す)
     Public Sub PostText(ByVal s As String)
-        If target Is Nothing OrElse target.IsDisposed Then Exit Sub
-        target.FindForm().Activate()
-        target.Focus()
+        If Not focusTarget() Then Exit Sub
         Dim wndProc As System.Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
         For Each c As Char In s
             wndProc.Invoke(target, New Object() {Message.Create(target.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
@@ -52,10 +50,16 @@ Public Class ClientHwnd
     End Sub
 
     Private Sub send(ByVal keys As String)
-        If target Is Nothing OrElse target.IsDisposed OrElse keys = "" Then Exit Sub
-        target.FindForm().Activate()
-        target.Focus()
+        If Not focusTarget() Then Exit Sub
         SendKeys.SendWait(keys)
     End Sub
+
+    '送り先のコントロールにフォーカスを移す(無ければFalse)
+    Private Function focusTarget() As Boolean
+        If target Is Nothing OrElse target.IsDisposed Then Return False
+        target.FindForm().Activate()
+        target.Focus()
+        Return True
+    End Function
 
 End Class

@@ -4,7 +4,8 @@ set -e
 here=$(cd "$(dirname "$0")" && pwd)
 export PATH="$here/stubs:$PATH" MONO_IOMAP=all
 # Engine 0 (IE) can't run here: a first start gets the settings resetInit makes, with the Gecko
-# stand-in, and buttons of the text-input window 22 high (Mono's font draws no caption in 20).
+# stand-in, and buttons of the text-input window 22 high (Mono's font draws no caption in 20);
+# a saved engine 0 (the program's reset sets it) becomes 1 before every start.
 init="$HOME/lorlatra/cytology2s/init.xml"
 if [ ! -f "$init" ]; then
   mkdir -p "$(dirname "$init")"
@@ -21,6 +22,7 @@ if [ ! -f "$init" ]; then
 </C_initial>
 XML
 fi
+sed -i 's|<e_settingRenderEngine>0</e_settingRenderEngine>|<e_settingRenderEngine>1</e_settingRenderEngine>|' "$init"
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
   Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &

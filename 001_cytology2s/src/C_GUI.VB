@@ -50,7 +50,7 @@ Public Class C_strPanelTB
         ToolStripStrPanel.Items.Add(ddButtonExit)
 
         ToolStripContainer1.TopToolStripPanel.Join(ToolStripStrPanel, getToolStripLocation, 0)
-        ToolStripStrPanel.Location = New Point(getToolStripLocation, 0) 'MonoのJoinは位置を反映しない
+        Form1.placeToolStrips() 'MonoのJoinは位置を反映しない
         getHwnd()
         Form1initiale_strPanelNameLength = Form1.initial.e_strPanelName.Length
     End Sub
@@ -293,7 +293,7 @@ Public Class C_timerTB
         ddbuttonExit = New ToolStripButton("×")
         ToolStripTimer.Items.Add(ddbuttonExit)
         ToolStripContainer1.TopToolStripPanel.Join(ToolStripTimer, getToolStripLocation, 0)
-        ToolStripTimer.Location = New Point(getToolStripLocation, 0) 'MonoのJoinは位置を反映しない
+        Form1.placeToolStrips() 'MonoのJoinは位置を反映しない
 
         AddHandler ddbuttonExit.Click, ddButtonExitEventHandler
         timer01.Interval = 500 '定時実行イベント発生間隔(ミリ秒)

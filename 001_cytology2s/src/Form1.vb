@@ -345,11 +345,12 @@ Public Class Form1
 		ToolStripMenuItemAddInSelect.DropDownItems.Clear()
 		Try
 			' Lists *.txt in addInDirectory and its subfolders. The menu text is the bare file
-			' name with "&" doubled, as in urlToToolMenu.
+			' name with "&" doubled, as in urlToToolMenu; the Tag keeps the file's path.
 			s = Directory.GetFiles(addInDirectory, "*.txt", System.IO.SearchOption.AllDirectories)
 			For Each s1 In s
 				toolStripMenuItem = New ToolStripMenuItem()
 				toolStripMenuItem.Text = Path.GetFileName(s1).Replace("&", "&&")
+				toolStripMenuItem.Tag = s1
 				ToolStripMenuItemAddInSelect.DropDownItems.Add(CType(toolStripMenuItem, ToolStripItem))
 				'クリックイベントを設定
 				AddHandler toolStripMenuItem.Click, AddressOf ToolStripMenuItemaddinSelectAddIn
@@ -369,14 +370,14 @@ Public Class Form1
 		_filename = sender.ToString.Replace("&&", "&")         'URLを取得
 
 		Try
-			r = New StreamReader(addInDirectory + "\" + _filename, System.Text.Encoding.GetEncoding("shift_jis"))
+			r = New StreamReader(CStr(sender.Tag), System.Text.Encoding.GetEncoding("shift_jis"))
 			While r.Peek() >= 0
 				programCode = programCode + r.ReadLine() + vbCrLf
 			End While
 			r.Close()
 
 		Catch ex As Exception
-			MessageBox.Show(Me, "アドインプログラムが読み取りでオープン出来ませんでした" + vbCrLf + addInDirectory + "\" + _filename, APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
+			MessageBox.Show(Me, "アドインプログラムが読み取りでオープン出来ませんでした" + vbCrLf + CStr(sender.Tag), APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
 			Exit Sub
 		End Try
 		' Set only after a complete read, so a failed open keeps the previous name while
@@ -944,15 +945,15 @@ Public Class Form1
                 'ここでタイプを取得します。
                 Try
                     ' Both types are looked up without a namespace, so AddIn in the add-in and Std
-                    ' in the resource must be declared at top level.
-                    compileTypeAddin = results.CompiledAssembly.GetType("AddIn")
+                    ' in the resource must be declared at top level. A missing one throws.
+                    compileTypeAddin = results.CompiledAssembly.GetType("AddIn", True)
                 Catch ex As System.Exception
                     toolStripCompile("ERROR", "")
                     MessageBox.Show(Me, "プログラムコードはAddInクラスで作成します", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End Try
                 Try
-                    compileTypeStandard = results.CompiledAssembly.GetType("Std")
+                    compileTypeStandard = results.CompiledAssembly.GetType("Std", True)
                 Catch ex As System.Exception
                     toolStripCompile("ERROR", "")
                     MessageBox.Show(Me, "クラスStdを組み込みできませんでした", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1045,6 +1046,8 @@ Public Class Form1
 		' StopFlag is set before AddIn_Stop, so loops in the add-in see the request even when
 		' AddIn_Stop is missing or fails.
 		compileTypeStandard.GetProperty("StopFlag").SetValue(Nothing, True, Nothing)
+		' The run's watcher ends with it, so a later run honours the emergency-stop setting.
+		If emergencyInstance IsNot Nothing Then emergencyInstance.EmergencySet(False)
 		emergencyInstance = Nothing
 
 		'プログラムのAddIn_Stopメソッドを実行
@@ -1302,13 +1305,27 @@ Public Class Form1
 					ToolStrip3 = Nothing
 				End If
 		End Select
-		' Mono's ToolStripPanel ignores Join's place and lines its strips up in the order they were
-		' added, so ToolStrip3 is added again after the new ToolStrip2, and both are placed here.
+		' Mono's ToolStripPanel ignores Join's place and keeps its strips in the order they were added,
+		' so ToolStrip3 and then the text-input and timer strips are added again after the new ToolStrip2.
 		If ToolStrip3 IsNot Nothing Then ToolStripContainer1.TopToolStripPanel.Controls.Remove(ToolStrip3) : ToolStripContainer1.TopToolStripPanel.Controls.Add(ToolStrip3)
-		If ToolStrip2 IsNot Nothing Then ToolStrip2.Location = New Point(ToolStrip1.Width + 3, 0)
-		If ToolStrip3 IsNot Nothing Then ToolStrip3.Location = New Point(ToolStrip2.Right + 3, 0)
+		For Each strip As Control In New ArrayList(ToolStripContainer1.TopToolStripPanel.Controls)
+			If strip IsNot ToolStrip1 AndAlso strip IsNot ToolStrip2 AndAlso strip IsNot ToolStrip3 Then ToolStripContainer1.TopToolStripPanel.Controls.Remove(strip) : ToolStripContainer1.TopToolStripPanel.Controls.Add(strip)
+		Next
+		placeToolStrips()
 		' Lets the strip repaint before the blocking compile or add-in call that follows.
 		Application.DoEvents()
+	End Sub
+
+	''' <summary>
+	''' Places the strips of the top panel side by side in the order they were added, as Join does
+	''' on Windows; Mono's ToolStripPanel leaves a newly joined strip over another.
+	''' </summary>
+	Friend Sub placeToolStrips()
+		Dim x As Integer = 0
+		For Each strip As Control In ToolStripContainer1.TopToolStripPanel.Controls
+			strip.Location = New Point(x, 0)
+			x = strip.Right + 3
+		Next
 	End Sub
 
 	'アドイン制御

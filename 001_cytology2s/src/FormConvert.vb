@@ -32,9 +32,10 @@ Friend Class FormConvert
 
 				Try
 					' The picture is loaded from a copy because a Bitmap keeps its source file
-					' locked while in use, which leaves the chosen file free.
+					' locked while in use, which leaves the chosen file free. Image.FromStream refuses data
+					' that is no image here; Mono's New Bitmap takes it and fails later, while painting.
 					File.Copy(sPath, tmpbmp)
-					PictureBoxBmp.Image = New Bitmap(New FileStream(tmpbmp, FileMode.Open, FileAccess.Read))
+					PictureBoxBmp.Image = Image.FromStream(New FileStream(tmpbmp, FileMode.Open, FileAccess.Read))
 				Catch ex As Exception
 					MessageBox.Show(Me, sPath & " が開けませんでした" & Chr(13) & Chr(10) & ex.Message, "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Error)
 				End Try

@@ -325,8 +325,8 @@ Public Class FormHtml
     End Sub
 
     Private Sub ButtonClipboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClipboard.Click
-        ' Clipboard.SetText throws on an empty string. This can happen before any tree node has
-        ' been selected.
+        ' Nothing is copied before a tree node has been chosen: Clipboard.SetText throws on an empty string.
+        If TextResult.TextLength = 0 Then Exit Sub
         Clipboard.SetText(TextResult.Text)
         MessageBox.Show(Me, "クリップボードへコピーしました" & vbCrLf & vbCrLf & TextResult.Text, "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub

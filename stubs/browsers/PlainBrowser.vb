@@ -1,7 +1,8 @@
 ' Stand-in for the GeckoFX and WebKit.NET browser engines, which can't be had on this machine.
-' A plain browser control, not a renderer: it fetches http, https and file addresses, sends the
-' user agent in force, keeps a back/forward history, takes the title from the page's <title>,
-' shows the page's text, and raises DocumentCompleted after Navigate has returned.
+' A plain browser control, not a renderer: it fetches http, https and file addresses, decodes
+' them by the header's or the page's charset, sends the user agent in force, keeps a
+' back/forward history, takes the title from the page's <title>, shows the page's text, and
+' raises DocumentCompleted after Navigate has returned.
 Imports System.Collections.Generic
 Imports System.IO
 Imports System.Net
@@ -20,7 +21,6 @@ Namespace StubBrowser
         Private position As Integer = -1
         Private WithEvents completedTimer As New Timer
         Private e_documentTitle As String = ""
-        Private e_documentText As String = ""
 
         Public Sub New()
             view.Multiline = True
@@ -44,13 +44,6 @@ Namespace StubBrowser
         Public ReadOnly Property DocumentTitle() As String
             Get
                 Return e_documentTitle
-            End Get
-        End Property
-
-        ''' <summary>The page's source as fetched.</summary>
-        Public ReadOnly Property DocumentText() As String
-            Get
-                Return e_documentText
             End Get
         End Property
 
@@ -96,33 +89,40 @@ Namespace StubBrowser
         End Sub
 
         Private Sub Load()
+            Dim html As String
             Try
-                e_documentText = Fetch(Url)
+                html = Fetch(Url)
             Catch ex As Exception
-                e_documentText = "<title></title>" & WebUtility.HtmlEncode(ex.Message)
+                html = "<title></title>" & WebUtility.HtmlEncode(ex.Message)
             End Try
-            Dim m As Match = Regex.Match(e_documentText, "<title[^>]*>(.*?)</title>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            Dim m As Match = Regex.Match(html, "<title[^>]*>(.*?)</title>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             e_documentTitle = If(m.Success, WebUtility.HtmlDecode(m.Groups(1).Value).Trim(), "")
-            view.Text = PageText(e_documentText)
+            view.Text = PageText(html)
             completedTimer.Start()
         End Sub
 
         Private Function Fetch(ByVal target As Uri) As String
-            If target.IsFile Then Return File.ReadAllText(target.LocalPath)
+            If target.IsFile Then Return Decode(File.ReadAllBytes(target.LocalPath), "")
             Dim request As HttpWebRequest = CType(WebRequest.Create(target), HttpWebRequest)
             request.UserAgent = AgentInForce()
             request.Timeout = 30000
-            Using response As HttpWebResponse = CType(request.GetResponse(), HttpWebResponse)
-                Dim encoding As Encoding = Encoding.UTF8
-                If response.CharacterSet <> "" Then
-                    Try
-                        encoding = Encoding.GetEncoding(response.CharacterSet)
-                    Catch ex As ArgumentException
-                    End Try
-                End If
-                Using reader As New StreamReader(response.GetResponseStream(), encoding)
-                    Return reader.ReadToEnd()
-                End Using
+            Using response As HttpWebResponse = CType(request.GetResponse(), HttpWebResponse), body As New MemoryStream
+                response.GetResponseStream().CopyTo(body)
+                ' CharacterSet can't be used: Mono gives ISO-8859-1 when the header names none.
+                Return Decode(body.ToArray(), Regex.Match(response.ContentType, "charset=[""']?([\w.:-]+)", RegexOptions.IgnoreCase).Groups(1).Value)
+            End Using
+        End Function
+
+        ''' <summary>The page decoded by the header's charset, else its meta charset, else UTF-8.</summary>
+        Private Shared Function Decode(ByVal bytes As Byte(), ByVal charset As String) As String
+            If charset = "" Then charset = Regex.Match(Encoding.ASCII.GetString(bytes), "<meta[^>]*charset\s*=\s*[""']?([\w.:-]+)", RegexOptions.IgnoreCase).Groups(1).Value
+            Dim pageEncoding As Encoding = Encoding.UTF8
+            Try
+                If charset <> "" Then pageEncoding = Encoding.GetEncoding(charset)
+            Catch ex As ArgumentException
+            End Try
+            Using reader As New StreamReader(New MemoryStream(bytes), pageEncoding)
+                Return reader.ReadToEnd()
             End Using
         End Function
 

@@ -35,7 +35,7 @@ Public Class AddInTests
         File.WriteAllText(Path.Combine(App.Documents, "addin", name & ".txt"), code, sjis)
         File.Delete(logFile)
         CallPrivate(f, "addInToToolMenu")
-        Dim item As ToolStripItem = f.ToolStripMenuItemAddInSelect.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = name & ".txt")
+        Dim item As ToolStripItem = f.ToolStripMenuItemAddInSelect.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = Path.GetFileName(name) & ".txt")
         Return Ui.Answering(DialogResult.OK, Sub() item.PerformClick())
     End Function
 
@@ -92,6 +92,34 @@ Public Class AddInTests
                    Dim messages As List(Of String) = choose(f, "broken", "Public Class AddIn" & vbCrLf & vbTab & "Dim x As Integer = (1" & vbCrLf & "End Class" & vbCrLf)
                    Assert.Equal({"Line:2 Column:23 :BC30198:')' expected."}, messages.Single().Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
                    Assert.Null(f.ToolStrip3)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub An_add_in_without_class_AddIn_is_refused_and_offers_no_run()
+        Ui.Run(Sub()
+                   Dim f As cytology2s.Form1 = App.Main()
+                   Dim messages As List(Of String) = choose(f, "other", "Public Class Other" & vbCrLf & "    Public Sub AddIn_Start()" & vbCrLf & "    End Sub" & vbCrLf & "End Class" & vbCrLf)
+                   Assert.Equal({"プログラムコードはAddInクラスで作成します"}, messages)
+                   Assert.Null(f.ToolStrip2)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Add_in_strips_stand_beside_the_timer_strip_and_a_subfolder_add_in_loads()
+        Ui.Run(Sub()
+                   Dim f As cytology2s.Form1 = App.Main()
+                   Dim timer As New cytology2s.C_timerTB(f.ToolStripContainer1)
+                   Dim timerStrip As ToolStrip = f.ToolStripContainer1.TopToolStripPanel.Controls.OfType(Of ToolStrip).Single(Function(s) s.Items.Count = 3 AndAlso s.Items(2).Text = "×")
+                   Directory.CreateDirectory(Path.Combine(App.Documents, "addin", "sub"))
+                   Assert.Empty(choose(f, "sub/deep", addIn("")))
+                   Assert.Equal("load CYTOLOGY" & vbLf, log())
+                   Dim strips As Control() = f.ToolStripContainer1.TopToolStripPanel.Controls.Cast(Of Control).ToArray()
+                   Assert.Equal(Of Control)({f.ToolStrip1, f.ToolStrip2, f.ToolStrip3, timerStrip}, strips)
+                   For i As Integer = 1 To strips.Length - 1
+                       Assert.True(strips(i).Left > strips(i - 1).Right, strips(i).Left & " <= " & strips(i - 1).Right)
+                   Next
+                   Ui.Answering(DialogResult.Yes, Sub() timerStrip.Items(2).PerformClick())
                End Sub)
     End Sub
 
@@ -154,6 +182,37 @@ Public Class AddInTests
                    keys.Join()
                    Assert.True(sw.Elapsed.TotalSeconds < 10)
                    Assert.Equal("load CYTOLOGY" & vbLf & "stop" & vbLf & "waited True" & vbLf, log())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub The_watcher_of_a_stopped_run_leaves_a_later_run_alone()
+        Ui.Run(Sub()
+                   Dim f As cytology2s.Form1 = App.Main()
+                   Dim setting As CheckBox = cytology2s.My.MyProject.Forms.FormSetting.CheckEmergency
+                   Assert.Empty(choose(f, "waiter", addIn("        sf.WaitSec(30)")))
+                   clickWhen(Function() f.ToolStrip2.Items.Count > 1, Function() f.ToolStrip2.Items(1), Sub() f.ToolStrip2.Items(0).PerformClick())
+                   setting.Checked = True
+                   Try
+                       Dim keys As New Thread(Sub()
+                                                  Process.Start("xdotool", "keydown shift ctrl alt").WaitForExit()
+                                                  Thread.Sleep(2600)
+                                                  Process.Start("xdotool", "keyup shift ctrl alt").WaitForExit()
+                                              End Sub)
+                       Dim during As String = Nothing
+                       clickWhen(Function() f.ToolStrip2.Items.Count > 1 AndAlso Not keys.IsAlive,
+                                 Function()
+                                     during = log()
+                                     Return f.ToolStrip2.Items(1)
+                                 End Function,
+                                 Sub()
+                                     keys.Start()
+                                     f.ToolStrip2.Items(0).PerformClick()
+                                 End Sub)
+                       Assert.Equal("load CYTOLOGY" & vbLf & "stop" & vbLf, during)
+                   Finally
+                       setting.Checked = False
+                   End Try
                End Sub)
     End Sub
 

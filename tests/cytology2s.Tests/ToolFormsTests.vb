@@ -26,6 +26,35 @@ Public Class ToolFormsTests
     End Sub
 
     <Fact>
+    Public Sub A_file_that_is_no_image_is_refused_with_a_message_and_the_form_stays()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "cytology2s_text.bmp")
+        IO.File.WriteAllText(file, "not an image")
+        Ui.Run(Sub()
+                   App.Main()
+                   Dim c As cytology2s.FormConvert = cytology2s.My.MyProject.Forms.FormConvert
+                   c.Show()
+                   ' Mono's file dialog: its name box and Open button are answered once it shows.
+                   Dim part As Func(Of String, Control) = Function(n) CType(GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c.OpenFileDialog1), Control)
+                   Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+                   AddHandler timer.Tick, Sub()
+                                              If Not part("fileNameComboBox").Visible Then Exit Sub
+                                              timer.Stop()
+                                              part("fileNameComboBox").Text = file
+                                              CType(part("openSaveButton"), Button).PerformClick()
+                                          End Sub
+                   timer.Start()
+                   Dim messages As List(Of String) = Ui.Answering(DialogResult.OK, Sub() c.ButtonOpen.PerformClick())
+                   timer.Dispose()
+                   c.Refresh()
+                   Application.DoEvents()
+                   Assert.StartsWith(file & " が開けませんでした", messages.Single())
+                   Assert.Null(c.PictureBoxBmp.Image)
+                   Assert.True(c.Visible)
+                   c.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub The_code_helper_shows_its_notice_on_Gecko_and_builds_a_tree_from_HTML()
         Ui.Run(Sub()
                    App.Main()

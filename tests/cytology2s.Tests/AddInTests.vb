@@ -60,6 +60,16 @@ Public Class AddInTests
         End Try
     End Sub
 
+    ''' <summary>A thread that, after the delay, holds Shift+Ctrl+Alt over two of the watcher's ticks.</summary>
+    Private Shared Function holdingShiftCtrlAlt(ByVal delay As Integer) As Thread
+        Return New Thread(Sub()
+                              Thread.Sleep(delay)
+                              Process.Start("xdotool", "keydown shift ctrl alt").WaitForExit()
+                              Thread.Sleep(2600)
+                              Process.Start("xdotool", "keyup shift ctrl alt").WaitForExit()
+                          End Sub)
+    End Function
+
     <Fact>
     Public Sub Add_in_files_are_made_saved_in_Shift_JIS_listed_and_deleted()
         Ui.Run(Sub()
@@ -170,12 +180,7 @@ Public Class AddInTests
         Ui.Run(Sub()
                    Dim f As cytology2s.Form1 = App.Main()
                    Assert.Empty(choose(f, "waiter", addIn("        sf.WaitSec(30)" & vbCrLf & "        Note(""waited "" & Std.StopFlag)")))
-                   Dim keys As New Thread(Sub()
-                                              Thread.Sleep(500)
-                                              Process.Start("xdotool", "keydown shift ctrl alt").WaitForExit()
-                                              Thread.Sleep(2600)
-                                              Process.Start("xdotool", "keyup shift ctrl alt").WaitForExit()
-                                          End Sub)
+                   Dim keys As Thread = holdingShiftCtrlAlt(500)
                    keys.Start()
                    Dim sw As Stopwatch = Stopwatch.StartNew()
                    f.ToolStrip2.Items(0).PerformClick()
@@ -194,11 +199,7 @@ Public Class AddInTests
                    clickWhen(Function() f.ToolStrip2.Items.Count > 1, Function() f.ToolStrip2.Items(1), Sub() f.ToolStrip2.Items(0).PerformClick())
                    setting.Checked = True
                    Try
-                       Dim keys As New Thread(Sub()
-                                                  Process.Start("xdotool", "keydown shift ctrl alt").WaitForExit()
-                                                  Thread.Sleep(2600)
-                                                  Process.Start("xdotool", "keyup shift ctrl alt").WaitForExit()
-                                              End Sub)
+                       Dim keys As Thread = holdingShiftCtrlAlt(0)
                        Dim during As String = Nothing
                        clickWhen(Function() f.ToolStrip2.Items.Count > 1 AndAlso Not keys.IsAlive,
                                  Function()

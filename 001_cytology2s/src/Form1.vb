@@ -197,6 +197,10 @@ Public Class Form1
 		initial.Width = Me.Width
 		initial.Height = Me.Height
 		initial.Save(initial)
+		' Mono finalizes every object as the process ends, in no set order: the shared default Font can go
+		' before the forms that closing only hid (and Mono's message boxes), whose finalizers then lay out
+		' their owner with it and fail. The process end frees the Font instead.
+		GC.SuppressFinalize(Control.DefaultFont)
 	End Sub
 
 	'アプリケーション終了時イベント

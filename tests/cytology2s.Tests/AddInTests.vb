@@ -45,19 +45,7 @@ Public Class AddInTests
 
     ''' <summary>Clicks the strip's button with this text once the condition holds, while the action runs.</summary>
     Private Shared Sub clickWhen(ByVal condition As Func(Of Boolean), ByVal button As Func(Of ToolStripItem), ByVal action As Action)
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   If condition() Then
-                                       timer.Stop()
-                                       button().PerformClick()
-                                   End If
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
+        Ui.Once(condition, Sub() button().PerformClick(), action)
     End Sub
 
     ''' <summary>A thread that, after the delay, holds Shift+Ctrl+Alt over two of the watcher's ticks.</summary>

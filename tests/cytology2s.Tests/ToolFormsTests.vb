@@ -35,16 +35,13 @@ Public Class ToolFormsTests
                    c.Show()
                    ' Mono's file dialog: its name box and Open button are answered once it shows.
                    Dim part As Func(Of String, Control) = Function(n) CType(GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c.OpenFileDialog1), Control)
-                   Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
-                   AddHandler timer.Tick, Sub()
-                                              If Not part("fileNameComboBox").Visible Then Exit Sub
-                                              timer.Stop()
-                                              part("fileNameComboBox").Text = file
-                                              CType(part("openSaveButton"), Button).PerformClick()
-                                          End Sub
-                   timer.Start()
-                   Dim messages As List(Of String) = Ui.Answering(DialogResult.OK, Sub() c.ButtonOpen.PerformClick())
-                   timer.Dispose()
+                   Dim messages As List(Of String) = Nothing
+                   Ui.Once(Function() part("fileNameComboBox").Visible,
+                           Sub()
+                               part("fileNameComboBox").Text = file
+                               CType(part("openSaveButton"), Button).PerformClick()
+                           End Sub,
+                           Sub() messages = Ui.Answering(DialogResult.OK, Sub() c.ButtonOpen.PerformClick()))
                    c.Refresh()
                    Application.DoEvents()
                    Assert.StartsWith(file & " が開けませんでした", messages.Single())

@@ -74,14 +74,14 @@ Public Module Ui
         Return texts
     End Function
 
-    ''' <summary>Runs the action; once the dialog it opens is shown, onShown works in it.</summary>
-    Public Sub WithDialog(ByVal dialog As Form, ByVal onShown As Action, ByVal action As Action)
+    ''' <summary>Runs the action; the first time the condition holds while it runs, work is done. Returns whether it was.</summary>
+    Public Function Once(ByVal condition As Func(Of Boolean), ByVal work As Action, ByVal action As Action) As Boolean
         Dim done As Boolean = False
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
-                                   If Not done AndAlso dialog.Visible Then
+                                   If Not done AndAlso condition() Then
                                        done = True
-                                       onShown()
+                                       work()
                                    End If
                                End Sub
         timer.Start()
@@ -90,7 +90,12 @@ Public Module Ui
         Finally
             timer.Dispose()
         End Try
-        Assert.True(done, "the dialog was not shown")
+        Return done
+    End Function
+
+    ''' <summary>Runs the action; once the dialog it opens is shown, onShown works in it.</summary>
+    Public Sub WithDialog(ByVal dialog As Form, ByVal onShown As Action, ByVal action As Action)
+        Assert.True(Once(Function() dialog.Visible, onShown, action), "the dialog was not shown")
     End Sub
 
     ''' <summary>Calls a non-public method of the program, as its own event wiring does.</summary>

@@ -50,46 +50,44 @@ Public Module Ui
         Return True
     End Function
 
+    ''' <summary>Runs the action while a timer calls tick every 50 ms.</summary>
+    Private Sub whileTicking(ByVal tick As Action, ByVal action As Action)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub() tick()
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Runs the action; each message box it shows meanwhile is answered with the given result.
     ''' Returns the texts of those message boxes.
     ''' </summary>
     Public Function Answering(ByVal result As DialogResult, ByVal action As Action) As List(Of String)
         Dim texts As New List(Of String)
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None Then
-                                           texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                                           f.DialogResult = result
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
+        whileTicking(Sub()
+                         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                             If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None Then
+                                 texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                 f.DialogResult = result
+                             End If
+                         Next
+                     End Sub, action)
         Return texts
     End Function
 
-    ''' <summary>Runs the action; the first time the condition holds while it runs, work is done. Returns whether it was.</summary>
-    Public Function Once(ByVal condition As Func(Of Boolean), ByVal work As Action, ByVal action As Action) As Boolean
+    ''' <summary>Runs the action; the first time the condition holds while it runs, todo is done. Returns whether it was.</summary>
+    Public Function Once(ByVal condition As Func(Of Boolean), ByVal todo As Action, ByVal action As Action) As Boolean
         Dim done As Boolean = False
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   If Not done AndAlso condition() Then
-                                       done = True
-                                       work()
-                                   End If
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
+        whileTicking(Sub()
+                         If Not done AndAlso condition() Then
+                             done = True
+                             todo()
+                         End If
+                     End Sub, action)
         Return done
     End Function
 

@@ -303,13 +303,13 @@ Public Class C_initial
         Dim file As String = Form1.cytology2sDirectory & "\init.xml"
         If System.IO.File.Exists(file) Then
             Dim xml As New System.Xml.Serialization.XmlSerializer(GetType(C_initial))
-            Dim f1 As New System.IO.FileStream(file, _
+            Using f1 As New System.IO.FileStream(file, _
                                                System.IO.FileMode.Open)
-            ' The deserialised object is new; elements absent from the file leave its fields at 0,
-            ' False, Nothing or empty arrays, not resetInit values. A malformed file throws from
-            ' Deserialize out of Load.
-            loadClass = CType(xml.Deserialize(f1), C_initial)
-            f1.Close()
+                ' The deserialised object is new; elements absent from the file leave its fields at 0,
+                ' False, Nothing or empty arrays, not resetInit values. A malformed file throws from
+                ' Deserialize out of Load, and the file is closed.
+                loadClass = CType(xml.Deserialize(f1), C_initial)
+            End Using
         Else
             resetInit()
         End If

@@ -48,31 +48,31 @@ Public Class FormHtml
         ' in lowercase in both the tree and the highlight.
         htmlCode = htmlCode.ToLower() + "   "
 
-        ' Each pass removes the text from the first "<!--" through the end of the first "-->". For
-        ' "a<!--x-->b", ts = 1 and te = 6 + 3 = 9, which leaves "ab".
-        While htmlCode.IndexOf("<!--") > 0 AndAlso htmlCode.IndexOf("-->") > 0
+        ' Each pass removes the text from the first "<!--" through the end of the first "-->" after
+        ' it. For "a<!--x-->b", ts = 1 and te = 6 + 3 = 9, which leaves "ab".
+        While htmlCode.IndexOf("<!--") > 0 AndAlso htmlCode.IndexOf("-->", htmlCode.IndexOf("<!--")) > 0
             ts = htmlCode.IndexOf("<!--")
-            te = htmlCode.IndexOf("-->") + 3
+            te = htmlCode.IndexOf("-->", ts) + 3
             htmlCode = htmlCode.Substring(0, ts) + htmlCode.Substring(te)
         End While
 
-        While htmlCode.IndexOf("<script") > 0 AndAlso htmlCode.IndexOf("/script>") > 0
+        While htmlCode.IndexOf("<script") > 0 AndAlso htmlCode.IndexOf("/script>", htmlCode.IndexOf("<script")) > 0
             ts = htmlCode.IndexOf("<script")
             ' The added 8 is the length of "/script>", so the closing tag is removed as well. The
             ' same applies to 10 for "/noscript>" and 7 for "/style>".
-            te = htmlCode.IndexOf("/script>") + 8
+            te = htmlCode.IndexOf("/script>", ts) + 8
             htmlCode = htmlCode.Substring(0, ts) + htmlCode.Substring(te)
         End While
 
-        While htmlCode.IndexOf("<noscript") > 0 AndAlso htmlCode.IndexOf("/noscript>") > 0
+        While htmlCode.IndexOf("<noscript") > 0 AndAlso htmlCode.IndexOf("/noscript>", htmlCode.IndexOf("<noscript")) > 0
             ts = htmlCode.IndexOf("<noscript")
-            te = htmlCode.IndexOf("/noscript>") + 10
+            te = htmlCode.IndexOf("/noscript>", ts) + 10
             htmlCode = htmlCode.Substring(0, ts) + htmlCode.Substring(te)
         End While
 
-        While htmlCode.IndexOf("<style") > 0 AndAlso htmlCode.IndexOf("/style>") > 0
+        While htmlCode.IndexOf("<style") > 0 AndAlso htmlCode.IndexOf("/style>", htmlCode.IndexOf("<style")) > 0
             ts = htmlCode.IndexOf("<style")
-            te = htmlCode.IndexOf("/style>") + 7
+            te = htmlCode.IndexOf("/style>", ts) + 7
             htmlCode = htmlCode.Substring(0, ts) + htmlCode.Substring(te)
         End While
 
@@ -389,11 +389,12 @@ Public Class FormHtml
                     searchItem2 = True
                 Case ""
                 Case Else
-                    ' A part starting with a digit is taken as a collection index. Any other part
-                    ' is taken as a quoted key. For example, Document,All,GetElementsByName,q,0
-                    ' becomes .WebBrowser.Document.All.GetElementsByName("q")(0).
-                    Select Case txt.Chars(0)
-                        Case "0"c, "1"c, "2"c, "3"c, "4"c, "5"c, "6"c, "7"c, "8"c, "9"c
+                    ' A part that is a whole number is taken as a collection index. Any other part,
+                    ' such as the name 2col, is taken as a quoted key. For example,
+                    ' Document,All,GetElementsByName,q,0 becomes
+                    ' .WebBrowser.Document.All.GetElementsByName("q")(0).
+                    Select Case Char.IsDigit(txt.Chars(0)) AndAlso Integer.TryParse(txt, Nothing)
+                        Case True
                             domStr = domStr & "(" & txt & ")"
                             searchNum = CInt(txt)
                             searchItem = True
@@ -464,6 +465,23 @@ Public Class FormHtml
 
             For Each str1 In textArr1
 
+                If Not searchFlag Then
+                    searchStart(textPoint) = RichTextHtml.TextLength
+                    textPoint += 1
+                    If searchStart.Length = textPoint Then
+                        ReDim Preserve searchStart(searchStart.Length + 100)
+                    End If
+
+                    If colorPoint = searchNum Then
+                        htmlCodeAddText(searchStr1, Color.Red)
+                    Else
+                        htmlCodeAddText(searchStr1, Color.DarkOrange)
+                    End If
+                    colorPoint += 1
+                Else
+                    searchFlag = False
+                End If
+
                 textArr2 = Split(str1, searchStr2)
 
                 If textArr2.Length > 1 Then
@@ -495,22 +513,6 @@ Public Class FormHtml
                     Next str2
                 Else
 
-                    If Not searchFlag Then
-                        searchStart(textPoint) = RichTextHtml.TextLength
-                        textPoint += 1
-                        If searchStart.Length = textPoint Then
-                            ReDim Preserve searchStart(searchStart.Length + 100)
-                        End If
-
-                        If colorPoint = searchNum Then
-                            htmlCodeAddText(searchStr1, Color.Red)
-                        Else
-                            htmlCodeAddText(searchStr1, Color.DarkOrange)
-                        End If
-                        colorPoint += 1
-                    Else
-                        searchFlag = False
-                    End If
                     htmlCodeAddText(str1, Color.Gray)
 
                 End If

@@ -35,7 +35,7 @@ Public Class WebFtp
             Return e_password
         End Get
         Set(ByVal value As String)
-            e_password = value.Trim.Trim("/"c)
+            e_password = value
         End Set
     End Property
     '設定與取得directory 
@@ -71,20 +71,20 @@ Public Class WebFtp
         Dim ftpReq As FtpWebRequest = Nothing
         Try
             If Me.FtpWebRequestUpload(ftpReq) = False Then Return -1
-            Dim debtstream As Stream = ftpReq.GetRequestStream
-            Dim localstream As New FileStream(localFilepath, FileMode.Open, FileAccess.Read)
-            Dim filebyte As Byte() = New Byte(1023) {}
-            Dim sleng As Integer
-            Do
-                sleng = localstream.Read(filebyte, 0, filebyte.Length)
-                If sleng = 0 Then
-                    Exit Do
-                End If
-                debtstream.Write(filebyte, 0, sleng)
-                filesize += sleng
-            Loop
-            localstream.Close()
-            debtstream.Close()
+            Using debtstream As Stream = ftpReq.GetRequestStream
+                Using localstream As New FileStream(localFilepath, FileMode.Open, FileAccess.Read)
+                    Dim filebyte As Byte() = New Byte(1023) {}
+                    Dim sleng As Integer
+                    Do
+                        sleng = localstream.Read(filebyte, 0, filebyte.Length)
+                        If sleng = 0 Then
+                            Exit Do
+                        End If
+                        debtstream.Write(filebyte, 0, sleng)
+                        filesize += sleng
+                    Loop
+                End Using
+            End Using
             Dim itemResponse As FtpWebResponse = ftpReq.GetResponse
             Dim responseStatusCode As Integer = itemResponse.StatusCode
             itemResponse.Close()
@@ -102,20 +102,20 @@ Public Class WebFtp
         Dim ftpReq As FtpWebRequest = Nothing
         Try
             If Me.FtpWebRequestUpload(ftpReq) = False Then Return -1
-            Dim debtstream As Stream = ftpReq.GetRequestStream
-            Dim localstream As New MemoryStream(System.Text.Encoding.UTF8.GetBytes(localStr))
-            Dim filebyte As Byte() = New Byte(1023) {}
-            Dim sleng As Integer
-            Do
-                sleng = localstream.Read(filebyte, 0, filebyte.Length)
-                If sleng = 0 Then
-                    Exit Do
-                End If
-                debtstream.Write(filebyte, 0, sleng)
-                filesize += sleng
-            Loop
-            localstream.Close()
-            debtstream.Close()
+            Using debtstream As Stream = ftpReq.GetRequestStream
+                Dim localstream As New MemoryStream(System.Text.Encoding.UTF8.GetBytes(localStr))
+                Dim filebyte As Byte() = New Byte(1023) {}
+                Dim sleng As Integer
+                Do
+                    sleng = localstream.Read(filebyte, 0, filebyte.Length)
+                    If sleng = 0 Then
+                        Exit Do
+                    End If
+                    debtstream.Write(filebyte, 0, sleng)
+                    filesize += sleng
+                Loop
+                localstream.Close()
+            End Using
             Dim itemResponse As FtpWebResponse = ftpReq.GetResponse
             Dim responseStatusCode As Integer = itemResponse.StatusCode
             itemResponse.Close()
@@ -154,28 +154,29 @@ Public Class WebFtp
         Dim ftpReq As FtpWebRequest = Nothing
         Try
             If Me.FtpWebRequestDownload(ftpReq) = False Then Return -1
-            Dim response As FtpWebResponse = ftpReq.GetResponse
-            Dim debtstream As Stream = response.GetResponseStream
-            Dim localstream As New FileStream(localFilepath, FileMode.Create, FileAccess.Write)
-            Dim filebyte As Byte() = New Byte(1023) {}
-            Dim sleng As Integer
-            Do
-                sleng = debtstream.Read(filebyte, 0, filebyte.Length)
-                If sleng = 0 Then
-                    Exit Do
+            Using response As FtpWebResponse = ftpReq.GetResponse
+                Dim debtstream As Stream = response.GetResponseStream
+                Using localstream As New FileStream(localFilepath, FileMode.Create, FileAccess.Write)
+                    Dim filebyte As Byte() = New Byte(1023) {}
+                    Dim sleng As Integer
+                    Do
+                        sleng = debtstream.Read(filebyte, 0, filebyte.Length)
+                        If sleng = 0 Then
+                            Exit Do
+                        End If
+                        localstream.Write(filebyte, 0, sleng)
+                        filesize += sleng
+                    Loop
+                End Using
+                debtstream.Close()
+                Dim responseStatusCode As Integer = response.StatusCode
+                response.Close()
+                If responseStatusCode = 226 Then
+                    Return filesize
+                Else
+                    Return -1
                 End If
-                localstream.Write(filebyte, 0, sleng)
-                filesize += sleng
-            Loop
-            localstream.Close()
-            debtstream.Close()
-            Dim responseStatusCode As Integer = response.StatusCode
-            response.Close()
-            If responseStatusCode = 226 Then
-                Return filesize
-            Else
-                Return -1
-            End If
+            End Using
         Catch ex As Exception
             Return -1
         End Try
@@ -185,30 +186,31 @@ Public Class WebFtp
         Dim ftpReq As FtpWebRequest = Nothing
         Try
             If Me.FtpWebRequestDownload(ftpReq) = False Then Return Nothing
-            Dim response As FtpWebResponse = ftpReq.GetResponse
-            Dim debtstream As Stream = response.GetResponseStream
-            Dim localstream As New MemoryStream
-            Dim filebyte As Byte() = New Byte(1023) {}
-            Dim sleng As Integer
-            Do
-                sleng = debtstream.Read(filebyte, 0, filebyte.Length)
-                If sleng = 0 Then
-                    Exit Do
+            Using response As FtpWebResponse = ftpReq.GetResponse
+                Dim debtstream As Stream = response.GetResponseStream
+                Dim localstream As New MemoryStream
+                Dim filebyte As Byte() = New Byte(1023) {}
+                Dim sleng As Integer
+                Do
+                    sleng = debtstream.Read(filebyte, 0, filebyte.Length)
+                    If sleng = 0 Then
+                        Exit Do
+                    End If
+                    filesize += sleng
+                    localstream.SetLength(filesize)
+                    localstream.Write(filebyte, 0, sleng)
+                Loop
+                Dim downstring As String = System.Text.Encoding.UTF8.GetString(localstream.ToArray)
+                localstream.Close()
+                debtstream.Close()
+                Dim responseStatusCode As Integer = response.StatusCode
+                response.Close()
+                If responseStatusCode = 226 Then
+                    Return downstring
+                Else
+                    Return Nothing
                 End If
-                filesize += sleng
-                localstream.SetLength(filesize)
-                localstream.Write(filebyte, 0, sleng)
-            Loop
-            Dim downstring As String = System.Text.Encoding.UTF8.GetString(localstream.ToArray)
-            localstream.Close()
-            debtstream.Close()
-            Dim responseStatusCode As Integer = response.StatusCode
-            response.Close()
-            If responseStatusCode = 226 Then
-                Return downstring
-            Else
-                Return Nothing
-            End If
+            End Using
         Catch ex As Exception
             Return Nothing
         End Try

@@ -87,14 +87,15 @@ Public Class WebMail
     End Sub
     Function Send() As Boolean
         Try
-            Dim mMsg As New Mail.MailMessage(e_mailfrom, e_mailto, e_subject, e_body)
-            Dim smtp As New Mail.SmtpClient
-            smtp.Host = e_host
-            smtp.Credentials = New System.Net.NetworkCredential(e_username, e_password)
-            smtp.EnableSsl = False
-            smtp.Send(mMsg)
-            mMsg.Dispose()
-            smtp.Dispose()
+            Using mMsg As New Mail.MailMessage(e_mailfrom, e_mailto, e_subject, e_body)
+                Using smtp As New Mail.SmtpClient
+                    smtp.Host = e_host
+                    smtp.Credentials = New System.Net.NetworkCredential(e_username, e_password)
+                    ' A user name and password go out only over a connection that STARTTLS secures.
+                    smtp.EnableSsl = e_username <> ""
+                    smtp.Send(mMsg)
+                End Using
+            End Using
             Return True
         Catch ex As Exception
             Return False

@@ -164,39 +164,40 @@ Public Class Form1
                 'WebResponseの取得
                 Dim objWebRes As HttpWebResponse = CType(objWebReq.GetResponse(), HttpWebResponse)
                 'Responseストリームの取得
-                Dim mReceiveStream As Stream = objWebRes.GetResponseStream()
-                'ローカルファイルストリームを作成する
-                Dim mFileStream As New FileStream(temporalyFile, FileMode.Create, FileAccess.Write)
-                'Responseの内容をコピーするためのバッファ
-                Dim recvBuffer As Byte() = New Byte(1024 - 1) {}
-                Dim ret As Integer = 0
-                'ファイルのダウンロード
-                Dim totalRecv As Integer = 0
+                Using mReceiveStream As Stream = objWebRes.GetResponseStream()
+                    'ローカルファイルストリームを作成する
+                    Using mFileStream As New FileStream(temporalyFile, FileMode.Create, FileAccess.Write)
+                        'Responseの内容をコピーするためのバッファ
+                        Dim recvBuffer As Byte() = New Byte(1024 - 1) {}
+                        Dim ret As Integer = 0
+                        'ファイルのダウンロード
+                        Dim totalRecv As Integer = 0
 
-                While 1 = 1
-                    'ファイルをダウンロードしてローカルファイルに書き込む
-                    ret = mReceiveStream.Read(recvBuffer, 0, recvBuffer.Length)
-                    If ret = 0 Then
-                        '終了
-                        Exit While
-                    End If
-                    mFileStream.Write(recvBuffer, 0, ret)
+                        While 1 = 1
+                            'ファイルをダウンロードしてローカルファイルに書き込む
+                            ret = mReceiveStream.Read(recvBuffer, 0, recvBuffer.Length)
+                            If ret = 0 Then
+                                '終了
+                                Exit While
+                            End If
+                            mFileStream.Write(recvBuffer, 0, ret)
 
-                    'ダウンロードしたバイト数を記録
-                    totalRecv += ret
-                    Me.LabelProgress.Text = totalRecv.ToString("#,##0") & " / " & filesizeNum.ToString("#,##0")
-                    If totalRecv < filesizeNum Then
-                        Me.ProgressBar1.Value = totalRecv
-                    End If
-                    Application.DoEvents()
-                End While
+                            'ダウンロードしたバイト数を記録
+                            totalRecv += ret
+                            Me.LabelProgress.Text = totalRecv.ToString("#,##0") & " / " & filesizeNum.ToString("#,##0")
+                            If totalRecv < filesizeNum Then
+                                Me.ProgressBar1.Value = totalRecv
+                            End If
+                            Application.DoEvents()
+                        End While
+                        '接続が切れてContent-Lengthより短く終わったものは新しいファイルとして置き換えない
+                        If totalRecv < objWebRes.ContentLength Then Throw New IOException("ダウンロードが途中で終了しました")
 
-                mFileStream.Close()
-                mReceiveStream.Close()
-
-                Me.LabelProgress.Text = totalRecv.ToString("#,##0") & " / " & totalRecv.ToString("#,##0")
-                Me.ProgressBar1.Value = filesizeNum
-                Application.DoEvents()
+                        Me.LabelProgress.Text = totalRecv.ToString("#,##0") & " / " & totalRecv.ToString("#,##0")
+                        Me.ProgressBar1.Value = filesizeNum
+                        Application.DoEvents()
+                    End Using
+                End Using
 
 
                 If System.IO.File.Exists(System.IO.Directory.GetCurrentDirectory & "\tmp00001.dat") = True Then

@@ -210,7 +210,7 @@ Public Class AddInTests
         Dim ftpRoot As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "cytology2s_ftp" & Guid.NewGuid().ToString("N"))).FullName
         Directory.CreateDirectory(Path.Combine(ftpRoot, "up"))
         Dim smtp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:25") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim ftp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 2121 -w -d " & ftpRoot) With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim ftp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 2121 -w -u user -P /secret -d " & ftpRoot) With {.UseShellExecute = False, .RedirectStandardError = True})
         Try
             Thread.Sleep(2000)
             Ui.Run(Sub()
@@ -219,10 +219,13 @@ Public Class AddInTests
                            "        Dim mail As New WebMail(""127.0.0.1"", """", """")" & vbCrLf &
                            "        mail.MailMessage(""addin@example.com"", ""user@example.com"", ""AddIn subject"", ""mail body"")" & vbCrLf &
                            "        Note(""mail "" & mail.Send())" & vbCrLf &
+                           "        Dim login As New WebMail(""127.0.0.1"", ""user"", ""secret"")" & vbCrLf &
+                           "        login.MailMessage(""addin@example.com"", ""user@example.com"", ""Login subject"", ""mail body"")" & vbCrLf &
+                           "        Note(""login "" & login.Send())" & vbCrLf &
                            "        Dim ftp As New WebFtp" & vbCrLf &
                            "        ftp.Host = ""127.0.0.1:2121""" & vbCrLf &
-                           "        ftp.Username = ""anonymous""" & vbCrLf &
-                           "        ftp.Password = ""a@example.com""" & vbCrLf &
+                           "        ftp.Username = ""user""" & vbCrLf &
+                           "        ftp.Password = ""/secret""" & vbCrLf &
                            "        ftp.Directory = ""up""" & vbCrLf &
                            "        ftp.RemoteFilename = ""file.txt""" & vbCrLf &
                            "        ftp.Pasv = True" & vbCrLf &
@@ -231,10 +234,12 @@ Public Class AddInTests
                            "        Std.ExitAddIn()")))
                        f.ToolStrip2.Items(0).PerformClick()
                    End Sub)
-            Assert.Equal("load CYTOLOGY" & vbLf & "mail True" & vbLf & "up 8" & vbLf & "down ftp text" & vbLf & "stop" & vbLf, log())
+            Assert.Equal("load CYTOLOGY" & vbLf & "mail True" & vbLf & "login False" & vbLf & "up 8" & vbLf & "down ftp text" & vbLf & "stop" & vbLf, log())
             Assert.Equal("ftp text", File.ReadAllText(Path.Combine(ftpRoot, "up", "file.txt")))
             smtp.Kill()
-            Assert.Contains("Subject: AddIn subject", smtp.StandardOutput.ReadToEnd())
+            Dim received As String = smtp.StandardOutput.ReadToEnd()
+            Assert.Contains("Subject: AddIn subject", received)
+            Assert.DoesNotContain("Login subject", received)
         Finally
             If Not smtp.HasExited Then smtp.Kill()
             ftp.Kill()

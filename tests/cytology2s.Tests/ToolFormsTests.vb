@@ -58,18 +58,24 @@ Public Class ToolFormsTests
                    Dim h As cytology2s.FormHtml = cytology2s.My.MyProject.Forms.FormHtml
                    h.Show()
                    Assert.StartsWith("Geckoモードでは使用できません", h.RichTextHtmlOriginal.Text)
-                   Dim html As String = "<html><!-- c --><body><form name=f1><input name=""q"" id=""box""><input name=""q""></form><div id=d2></div><script>x</script></body></html>"
-                   h.GetType().GetField("htmlCode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(h, html)
+                   h.ButtonClipboard.PerformClick()
+                   Dim html As String = "<html>a--><!-- c --><body><form name=f1><input name=""q"" id=""box""><input name=""q""><input name=""2col""></form><div id=d2></div><div>y</div><script>w(""<script><\/script>"")</script><script>x</script></body></html>"
+                   Dim htmlCode As Reflection.FieldInfo = h.GetType().GetField("htmlCode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                   htmlCode.SetValue(h, html)
                    CallPrivate(h, "treeSet")
                    Dim doc As TreeNode = h.TreeView1.Nodes(0)
                    Dim byName As TreeNode = doc.Nodes(0).Nodes(0)
-                   Assert.Equal({"f1", "q"}, byName.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                   Assert.Equal({"f1", "q", "2col"}, byName.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                    Assert.Equal(2, byName.Nodes(1).Nodes.Count)
                    Assert.Equal({"html", "body", "form", "input", "div"}, doc.Nodes(1).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                    Assert.Equal({"box", "d2"}, doc.Nodes(2).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                    Assert.Equal(1, doc.Nodes(3).Nodes.Count)
                    h.TreeView1.SelectedNode = byName.Nodes(1).Nodes(1)
                    Assert.Equal(".WebBrowser.Document.All.GetElementsByName(""q"")(1)", h.TextResult.Text)
+                   h.TreeView1.SelectedNode = byName.Nodes(2)
+                   Assert.Equal(".WebBrowser.Document.All.GetElementsByName(""2col"")", h.TextResult.Text)
+                   h.TreeView1.SelectedNode = doc.Nodes(1).Nodes(4).Nodes(1)
+                   Assert.Equal(htmlCode.GetValue(h), h.RichTextHtml.Text)
                    h.Close()
                End Sub)
     End Sub

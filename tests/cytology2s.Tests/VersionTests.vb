@@ -93,6 +93,37 @@ Public Class VersionTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Vck_keeps_the_program_when_the_download_breaks_off()
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "vcktest" & Guid.NewGuid().ToString("N"))).FullName
+        File.WriteAllText(Path.Combine(folder, "dummyapp.exe"), "old")
+        Dim server As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        server.Start()
+        Dim breaking As New Thread(Sub()
+                                       Using client As Sockets.TcpClient = server.AcceptTcpClient(), stream As Stream = client.GetStream()
+                                           stream.Read(New Byte(4095) {}, 0, 4096)
+                                           Dim part As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 1000" & vbCrLf & vbCrLf & "partial")
+                                           stream.Write(part, 0, part.Length)
+                                       End Using
+                                   End Sub)
+        breaking.Start()
+        Dim keep As String = Environment.CurrentDirectory
+        Try
+            Environment.CurrentDirectory = folder
+            Ui.Run(Sub()
+                       Dim messages As List(Of String) = Nothing
+                       Dim f As vck.Form1 = startVck({"currentversion=1.0.0.0", "software=dummyapp", "newversion=1.1.0.0", "newdate=2026/12/01", "filesize=1000",
+                                                      "downurl=http://127.0.0.1:" & CType(server.LocalEndpoint, IPEndPoint).Port & "/dummyapp.exe", "filename=dummyapp.exe", "processname=dummyapp"}, messages)
+                       messages = Ui.Answering(DialogResult.OK, Sub() f.ButtonOK.PerformClick())
+                       Assert.Equal({"ダウンロードが途中で終了しました"}, messages)
+                   End Sub)
+            Assert.Equal("old", File.ReadAllText(Path.Combine(folder, "dummyapp.exe")))
+        Finally
+            Environment.CurrentDirectory = keep
+            server.Stop()
+        End Try
+    End Sub
+
     Private Shared Function commandLine(ByVal p As Process) As String
         Try
             Return File.ReadAllText("/proc/" & p.Id & "/cmdline")

@@ -28,8 +28,8 @@ Public Class Form1
         '改行,スペース、水平タブ、復帰、改ページの除去用
         Dim charsToTrim() As Char = {Chr(13), Chr(10), Chr(9), Chr(32)}
 
-        Dim arg(10) As String
-        Dim argMin(10) As String
+        Dim argName(10) As String
+        Dim argValue(10) As String
         Dim i As Integer
 
         i = 0
@@ -39,8 +39,8 @@ Public Class Form1
 
             Dim index As Integer = s.IndexOf("=")
             If index <> -1 Then
-                arg(i) = s.Substring(0, index).Trim(charsToTrim)
-                argMin(i) = s.Substring(index + 1).Trim(charsToTrim)
+                argName(i) = s.Substring(0, index).Trim(charsToTrim)
+                argValue(i) = s.Substring(index + 1).Trim(charsToTrim)
                 i += 1
             End If
         Next
@@ -55,31 +55,31 @@ Public Class Form1
         Dim paracnt As Integer = 0
 
         For m As Integer = 0 To i - 1
-            Select Case arg(m)
+            Select Case argName(m)
                 Case "currentversion"
-                    currentversion = argMin(m)
+                    currentversion = argValue(m)
                     paracnt += 1
                 Case "software"
-                    software = argMin(m)
+                    software = argValue(m)
                     paracnt += 1
                 Case "newversion"
-                    newversion = argMin(m)
+                    newversion = argValue(m)
                     paracnt += 1
                 Case "newdate"
-                    newdate = argMin(m)
+                    newdate = argValue(m)
                     paracnt += 1
                 Case "filesize"
-                    filesize = argMin(m)
+                    filesize = argValue(m)
                     filesizeNum = integerVal(filesize)
                     paracnt += 1
                 Case "downurl"
-                    downurl = argMin(m)
+                    downurl = argValue(m)
                     paracnt += 1
                 Case "filename"
-                    filename = argMin(m)
+                    filename = argValue(m)
                     paracnt += 1
                 Case "processname"
-                    processname = argMin(m)
+                    processname = argValue(m)
                     paracnt += 1
             End Select
         Next
@@ -275,18 +275,18 @@ Public Class Form1
                     i += 1
                     If n Then
                         n += 1
-                        val = val * 10 + [Double].Parse(ch.ToString())
+                        val = val * 10 + Double.Parse(ch.ToString())
                     End If
                 Case "1"c To "9"c
                     i += 1
                     n += 1
-                    val = val * 10 + [Double].Parse(ch.ToString())
+                    val = val * 10 + Double.Parse(ch.ToString())
                 Case Else
                     Exit While
             End Select
         End While
 
-        If [Double].IsInfinity(val) Then
+        If Double.IsInfinity(val) Then
             Return 0
         End If
 

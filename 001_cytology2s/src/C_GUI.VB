@@ -13,9 +13,9 @@ Public Class C_strPanelTB
     Dim ToolStripStrPanel As ToolStrip
     Dim ddButton As ToolStripDropDownButton
     Dim ddItemButtonHwnd As ToolStripButton
-    Dim ddItemCheckExec As CheckBox
+    Dim ddItemCheckEnter As CheckBox
     Dim ddButtonExit As ToolStripButton
-    Dim Form1initiale_strPanelNameLength As Integer
+    Dim strPanelNameLength As Integer
     Friend Sub New(ByVal ToolStripC As ToolStripContainer)
         ToolStripContainer1 = ToolStripC
         ToolStripStrPanel = New ToolStrip()
@@ -26,12 +26,12 @@ Public Class C_strPanelTB
         ddItemButtonHwnd = New ToolStripButton("", New Bitmap(Me.GetType, "reload.gif"))
         AddHandler ddItemButtonHwnd.Click, AddressOf getHwnd
         ddMenu.Items.Add(ddItemButtonHwnd)
-        ddItemCheckExec = New CheckBox
-        ddItemCheckExec.Text = "Enter付加"
-        ddItemCheckExec.BackColor = Color.Transparent
-        ddItemCheckExec.Checked = Form1.initial.strPanelAddEnter
-        Dim ddItemCheckExecHost As New ToolStripControlHost(ddItemCheckExec)
-        ddMenu.Items.Add(ddItemCheckExecHost)
+        ddItemCheckEnter = New CheckBox
+        ddItemCheckEnter.Text = "Enter付加"
+        ddItemCheckEnter.BackColor = Color.Transparent
+        ddItemCheckEnter.Checked = Form1.initial.strPanelAddEnter
+        Dim ddItemCheckEnterHost As New ToolStripControlHost(ddItemCheckEnter)
+        ddMenu.Items.Add(ddItemCheckEnterHost)
         ReDim strButton(Form1.initial.e_strPanelName.Length)
         For i As Integer = 0 To Form1.initial.e_strPanelName.Length - 1
             strButton(i) = New ToolStripButton()
@@ -52,11 +52,11 @@ Public Class C_strPanelTB
         ToolStripContainer1.TopToolStripPanel.Join(ToolStripStrPanel, getToolStripLocation, 0)
         Form1.placeToolStrips() 'MonoのJoinは位置を反映しない
         getHwnd()
-        Form1initiale_strPanelNameLength = Form1.initial.e_strPanelName.Length
+        strPanelNameLength = Form1.initial.e_strPanelName.Length
     End Sub
     Private Sub ddButtonExit_Click()
         If MessageBox.Show("文字送信メニューを閉じますか?", "サイトロジー2S", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
-            For i As Integer = 0 To Form1initiale_strPanelNameLength - 1
+            For i As Integer = 0 To strPanelNameLength - 1
                 RemoveHandler strButton(i).Click, AddressOf strButton_Click
             Next
             RemoveHandler ddButtonExit.Click, ddButtonExitEventHandler
@@ -217,7 +217,7 @@ Public Class C_strPanelTB
         Dim item As ToolStripButton = CType(sender, ToolStripButton)
         Dim i As Integer = item.Tag
         chw.PostText(Form1.initial.e_strPanelStr(i))
-        If ddItemCheckExec.Checked Then
+        If ddItemCheckEnter.Checked Then
             chw.PostKey(Keys.Enter)
         End If
         Application.DoEvents()

@@ -362,14 +362,14 @@ Class C_webTab
 	''' </summary>
 	Friend Function currentIndexEquals(ByVal sIndex As Integer) As Integer
 		'現在選択されているタブのindex.
-		Dim currnetNum As Integer = -1
+		Dim currentNum As Integer = -1
 		For i As Integer = 0 To Length() - 1
 			If sIndex = Me.TabUse(i) Then
-				currnetNum = i
+				currentNum = i
 				Exit For
 			End If
 		Next
-		Return currnetNum
+		Return currentNum
 	End Function
 	''' <summary>
 	''' Returns the first slot whose control equals sender, or -1. Free slots hold Nothing and never

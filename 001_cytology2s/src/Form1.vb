@@ -109,20 +109,20 @@ Public Class Form1
         If initial.settingRenderEngine = 0 Then
             renderEngine = 0
             FormSetting.RadioRenderIE.Checked = True
-            FormSetting.LabelLenderEngine.Text = "現在：Trident"
+            FormSetting.LabelRenderEngine.Text = "現在：Trident"
         ElseIf initial.settingRenderEngine = 1 Then
             renderEngine = 1
             FormSetting.RadioRenderGecko.Checked = True
-            FormSetting.LabelLenderEngine.Text = "現在：Gecko"
+            FormSetting.LabelRenderEngine.Text = "現在：Gecko"
         ElseIf initial.settingRenderEngine = 2 Then
             renderEngine = 2
             FormSetting.RadioRenderWebkit.Checked = True
-            FormSetting.LabelLenderEngine.Text = "現在：WebKit"
+            FormSetting.LabelRenderEngine.Text = "現在：WebKit"
 
         Else
             renderEngine = 0
             FormSetting.RadioRenderIE.Checked = True
-            FormSetting.LabelLenderEngine.Text = "現在：不明"
+            FormSetting.LabelRenderEngine.Text = "現在：不明"
         End If
         'タブページを作る
         tabPageAdd()

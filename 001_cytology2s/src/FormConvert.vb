@@ -132,26 +132,26 @@ Friend Class FormConvert
 
 	Private Sub makeTmpFilelog(tmpfilePath As String)
 
-		Dim angosamasw As System.IO.StreamWriter
+		Dim logWriter As System.IO.StreamWriter
 
-		angosamasw = New System.IO.StreamWriter(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt", True)
+		logWriter = New System.IO.StreamWriter(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt", True)
 
-		angosamasw.WriteLine(tmpfilePath)
+		logWriter.WriteLine(tmpfilePath)
 
-		angosamasw.Close()
+		logWriter.Close()
 	End Sub
 
 	Friend Sub unlinkTmpFilelog()
 
-		Dim angosamasr As System.IO.StreamReader
+		Dim logReader As System.IO.StreamReader
 		Dim delfilepath As String
 
 		If File.Exists(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt") Then
 
-			angosamasr = New System.IO.StreamReader(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt")
+			logReader = New System.IO.StreamReader(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt")
 
-			Do While angosamasr.Peek >= 0
-				delfilepath = angosamasr.ReadLine()
+			Do While logReader.Peek >= 0
+				delfilepath = logReader.ReadLine()
 
 				If System.IO.File.Exists(delfilepath) = True Then
 
@@ -160,7 +160,7 @@ Friend Class FormConvert
 				End If
 			Loop
 
-			angosamasr.Close()
+			logReader.Close()
 
 			If File.Exists(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt") Then
 				' The log is removed only after every file it lists has been handled.

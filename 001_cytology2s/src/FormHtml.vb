@@ -117,7 +117,7 @@ Public Class FormHtml
     ''' </summary>
     Private Sub treeSetName(ByVal htmlCode As String)
 
-        Dim metaFlag As Boolean
+        Dim foundFlag As Boolean
 
         Dim c As Integer
         Dim d As Integer
@@ -128,35 +128,35 @@ Public Class FormHtml
         Dim qualifierName As String()
         Dim strName As String
 
-        Dim crdId As String()
-        Dim strId As String
+        Dim pieces As String()
+        Dim piece As String
 
         '▼name
-        crdId = Split(htmlCode, "name=")
+        pieces = Split(htmlCode, "name=")
 
         '============================================================================================='
         ' name 
         '============================================================================================='
-        For Each strId In crdId
-            If strId.StartsWith("<") Then Continue For
-            If strId.StartsWith("""") Then
+        For Each piece In pieces
+            If piece.StartsWith("<") Then Continue For
+            If piece.StartsWith("""") Then
 
                 ' For a quoted value, element 1 is the text between the first pair of quotes. For
                 ' example, "q" type=x gives q.
-                qualifierName = strId.Split(""""c)
+                qualifierName = piece.Split(""""c)
                 strName = qualifierName(1)
 
-                metaFlag = False
+                foundFlag = False
 
                 For c = 0 To nameValues.Length - 1
                     If nameValues(c) = strName Then
                         countNum(c) += 1
-                        metaFlag = True
+                        foundFlag = True
                         Exit For
                     End If
                 Next
 
-                If Not metaFlag Then
+                If Not foundFlag Then
 
                     ' nameValues grows by one here. countNum is then resized from the new length,
                     ' so its indexes always cover nameValues.
@@ -169,20 +169,20 @@ Public Class FormHtml
 
             Else
                 ' For an unquoted value, the name runs up to the first space or '>'.
-                qualifierName = strId.Split(" "c, ">"c)
+                qualifierName = piece.Split(" "c, ">"c)
                 strName = qualifierName(0)
 
-                metaFlag = False
+                foundFlag = False
 
                 For c = 0 To nameValues.Length - 1
                     If nameValues(c) = strName Then
                         countNum(c) += 1
-                        metaFlag = True
+                        foundFlag = True
                         Exit For
                     End If
                 Next
 
-                If Not metaFlag Then
+                If Not foundFlag Then
 
                     ReDim Preserve nameValues(nameValues.Length)
                     ReDim Preserve countNum(nameValues.Length)
@@ -205,7 +205,7 @@ Public Class FormHtml
 
     Private Sub treeSetTagName(ByVal htmlCode As String)
 
-        Dim metaFlag As Boolean
+        Dim foundFlag As Boolean
 
         Dim c As Integer
         Dim d As Integer
@@ -231,16 +231,16 @@ Public Class FormHtml
                 qualifierName = strObj.Split(" "c, ">"c)
                 strName = qualifierName(0)
 
-                metaFlag = False
+                foundFlag = False
                 For c = 0 To nameValues.Length - 1
                     If nameValues(c) = strName Then
                         countNum(c) += 1
-                        metaFlag = True
+                        foundFlag = True
                         Exit For
                     End If
                 Next
 
-                If Not metaFlag Then
+                If Not foundFlag Then
 
                     ReDim Preserve nameValues(nameValues.Length)
                     ReDim Preserve countNum(nameValues.Length)
@@ -272,20 +272,20 @@ Public Class FormHtml
         Dim qualifierName As String()
         Dim strName As String
 
-        Dim crdId As String()
-        Dim strId As String
+        Dim pieces As String()
+        Dim piece As String
 
         '----------------------------------------------------------
-        crdId = Split(htmlCode, "id=")
+        pieces = Split(htmlCode, "id=")
         '----------------------------------------------------------
         '============================================================================================='
         ' id 
         '============================================================================================='
-        For Each strId In crdId
-            If strId.StartsWith("<") Then Continue For
-            If strId.StartsWith("""") Then
+        For Each piece In pieces
+            If piece.StartsWith("<") Then Continue For
+            If piece.StartsWith("""") Then
 
-                qualifierName = strId.Split(""""c)
+                qualifierName = piece.Split(""""c)
                 strName = qualifierName(1)
 
                 ReDim Preserve nameValues(nameValues.Length)
@@ -293,7 +293,7 @@ Public Class FormHtml
                 nameValues(nameValues.Length - 1) = strName
 
             Else
-                qualifierName = strId.Split(" "c, ">"c)
+                qualifierName = piece.Split(" "c, ">"c)
                 strName = qualifierName(0)
 
                 ReDim Preserve nameValues(nameValues.Length)
@@ -311,15 +311,15 @@ Public Class FormHtml
 
     Private Sub treeSetForm(ByVal htmlCode As String)
         Dim a As Integer
-        Dim crdId As String()
+        Dim pieces As String()
 
         ' Splitting on n occurrences of "<form" gives n + 1 pieces, so this loop adds n nodes. For
         ' example, two forms add nodes "0" and "1".
-        crdId = Split(htmlCode, "<form")
+        pieces = Split(htmlCode, "<form")
         '============================================================================================='
         ' form 
         '============================================================================================='
-        For a = 0 To crdId.Length() - 2
+        For a = 0 To pieces.Length() - 2
             TreeView1.Nodes(0).Nodes(3).Nodes.Add(a.ToString())
         Next
     End Sub

@@ -57,7 +57,7 @@ Partial Class FormSetting
         Me.Label11 = New System.Windows.Forms.Label()
         Me.Panel7 = New System.Windows.Forms.Panel()
         Me.RadioRenderWebkit = New System.Windows.Forms.RadioButton()
-        Me.LabelLenderEngine = New System.Windows.Forms.Label()
+        Me.LabelRenderEngine = New System.Windows.Forms.Label()
         Me.Label15 = New System.Windows.Forms.Label()
         Me.RadioRenderGecko = New System.Windows.Forms.RadioButton()
         Me.RadioRenderIE = New System.Windows.Forms.RadioButton()
@@ -431,7 +431,7 @@ Partial Class FormSetting
         '
         Me.Panel7.BackColor = System.Drawing.Color.WhiteSmoke
         Me.Panel7.Controls.Add(Me.RadioRenderWebkit)
-        Me.Panel7.Controls.Add(Me.LabelLenderEngine)
+        Me.Panel7.Controls.Add(Me.LabelRenderEngine)
         Me.Panel7.Controls.Add(Me.Label15)
         Me.Panel7.Controls.Add(Me.RadioRenderGecko)
         Me.Panel7.Controls.Add(Me.RadioRenderIE)
@@ -453,14 +453,14 @@ Partial Class FormSetting
         Me.RadioRenderWebkit.Text = "WebKit(Safari,Chrome,Android)"
         Me.RadioRenderWebkit.UseVisualStyleBackColor = True
         '
-        'LabelLenderEngine
+        'LabelRenderEngine
         '
-        Me.LabelLenderEngine.AutoSize = True
-        Me.LabelLenderEngine.Location = New System.Drawing.Point(124, 9)
-        Me.LabelLenderEngine.Name = "LabelLenderEngine"
-        Me.LabelLenderEngine.Size = New System.Drawing.Size(47, 12)
-        Me.LabelLenderEngine.TabIndex = 11
-        Me.LabelLenderEngine.Text = "現在：--"
+        Me.LabelRenderEngine.AutoSize = True
+        Me.LabelRenderEngine.Location = New System.Drawing.Point(124, 9)
+        Me.LabelRenderEngine.Name = "LabelRenderEngine"
+        Me.LabelRenderEngine.Size = New System.Drawing.Size(47, 12)
+        Me.LabelRenderEngine.TabIndex = 11
+        Me.LabelRenderEngine.Text = "現在：--"
         '
         'Label15
         '
@@ -716,7 +716,7 @@ Partial Class FormSetting
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents Panel7 As System.Windows.Forms.Panel
-    Friend WithEvents LabelLenderEngine As System.Windows.Forms.Label
+    Friend WithEvents LabelRenderEngine As System.Windows.Forms.Label
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents RadioRenderGecko As System.Windows.Forms.RadioButton
     Friend WithEvents RadioRenderIE As System.Windows.Forms.RadioButton

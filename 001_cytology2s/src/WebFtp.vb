@@ -71,7 +71,7 @@ Public Class WebFtp
         Dim ftpReq As FtpWebRequest = Nothing
         Try
             If Me.FtpWebRequestUpload(ftpReq) = False Then Return -1
-            Using debtstream As Stream = ftpReq.GetRequestStream
+            Using requestStream As Stream = ftpReq.GetRequestStream
                 Using localstream As New FileStream(localFilepath, FileMode.Open, FileAccess.Read)
                     Dim filebyte As Byte() = New Byte(1023) {}
                     Dim sleng As Integer
@@ -80,7 +80,7 @@ Public Class WebFtp
                         If sleng = 0 Then
                             Exit Do
                         End If
-                        debtstream.Write(filebyte, 0, sleng)
+                        requestStream.Write(filebyte, 0, sleng)
                         filesize += sleng
                     Loop
                 End Using
@@ -102,7 +102,7 @@ Public Class WebFtp
         Dim ftpReq As FtpWebRequest = Nothing
         Try
             If Me.FtpWebRequestUpload(ftpReq) = False Then Return -1
-            Using debtstream As Stream = ftpReq.GetRequestStream
+            Using requestStream As Stream = ftpReq.GetRequestStream
                 Dim localstream As New MemoryStream(System.Text.Encoding.UTF8.GetBytes(localStr))
                 Dim filebyte As Byte() = New Byte(1023) {}
                 Dim sleng As Integer
@@ -111,7 +111,7 @@ Public Class WebFtp
                     If sleng = 0 Then
                         Exit Do
                     End If
-                    debtstream.Write(filebyte, 0, sleng)
+                    requestStream.Write(filebyte, 0, sleng)
                     filesize += sleng
                 Loop
                 localstream.Close()
@@ -155,12 +155,12 @@ Public Class WebFtp
         Try
             If Me.FtpWebRequestDownload(ftpReq) = False Then Return -1
             Using response As FtpWebResponse = ftpReq.GetResponse
-                Dim debtstream As Stream = response.GetResponseStream
+                Dim responseStream As Stream = response.GetResponseStream
                 Using localstream As New FileStream(localFilepath, FileMode.Create, FileAccess.Write)
                     Dim filebyte As Byte() = New Byte(1023) {}
                     Dim sleng As Integer
                     Do
-                        sleng = debtstream.Read(filebyte, 0, filebyte.Length)
+                        sleng = responseStream.Read(filebyte, 0, filebyte.Length)
                         If sleng = 0 Then
                             Exit Do
                         End If
@@ -168,7 +168,7 @@ Public Class WebFtp
                         filesize += sleng
                     Loop
                 End Using
-                debtstream.Close()
+                responseStream.Close()
                 Dim responseStatusCode As Integer = response.StatusCode
                 response.Close()
                 If responseStatusCode = 226 Then
@@ -187,12 +187,12 @@ Public Class WebFtp
         Try
             If Me.FtpWebRequestDownload(ftpReq) = False Then Return Nothing
             Using response As FtpWebResponse = ftpReq.GetResponse
-                Dim debtstream As Stream = response.GetResponseStream
+                Dim responseStream As Stream = response.GetResponseStream
                 Dim localstream As New MemoryStream
                 Dim filebyte As Byte() = New Byte(1023) {}
                 Dim sleng As Integer
                 Do
-                    sleng = debtstream.Read(filebyte, 0, filebyte.Length)
+                    sleng = responseStream.Read(filebyte, 0, filebyte.Length)
                     If sleng = 0 Then
                         Exit Do
                     End If
@@ -202,7 +202,7 @@ Public Class WebFtp
                 Loop
                 Dim downstring As String = System.Text.Encoding.UTF8.GetString(localstream.ToArray)
                 localstream.Close()
-                debtstream.Close()
+                responseStream.Close()
                 Dim responseStatusCode As Integer = response.StatusCode
                 response.Close()
                 If responseStatusCode = 226 Then

@@ -325,10 +325,10 @@ Public Class C_timerTB
         Dim strTime As String
         Dim resultTime As String
         Dim resultTimeAbs As Long
-        Dim datestart As Long = Math.Floor(ddItemDatePickerStart.Value.Ticks / 10000000 / 86400) * 86400
-        Dim timeStart As Long = ddItemTimePickerStart.Value.Ticks / 10000000 Mod 86400
+        Dim datestart As Long = Math.Floor(ddItemDatePickerStart.Value.Ticks / TimeSpan.TicksPerSecond / 86400) * 86400
+        Dim timeStart As Long = ddItemTimePickerStart.Value.Ticks / TimeSpan.TicksPerSecond Mod 86400
         Dim timeResultStart As Long = datestart + timeStart
-        resultTimeAbs = timeResultStart - (Math.Floor((DateTime.Now.Ticks / 10000000)))
+        resultTimeAbs = timeResultStart - (Math.Floor((DateTime.Now.Ticks / TimeSpan.TicksPerSecond)))
         If resultTimeAbs > 0 Then
             ddItemLabelStart.ForeColor = Color.Black
             strTime = ""
@@ -350,10 +350,10 @@ Public Class C_timerTB
             ddButtonStart.Text = ""
         End If
 
-        Dim datestop As Long = Math.Floor(ddItemDatePickerStop.Value.Ticks / 10000000 / 86400) * 86400
-        Dim timeStop As Long = ddItemTimePickerStop.Value.Ticks / 10000000 Mod 86400
+        Dim datestop As Long = Math.Floor(ddItemDatePickerStop.Value.Ticks / TimeSpan.TicksPerSecond / 86400) * 86400
+        Dim timeStop As Long = ddItemTimePickerStop.Value.Ticks / TimeSpan.TicksPerSecond Mod 86400
         Dim timeResultStop As Long = datestop + timeStop
-        resultTimeAbs = timeResultStop - (Math.Floor((DateTime.Now.Ticks / 10000000)))
+        resultTimeAbs = timeResultStop - (Math.Floor((DateTime.Now.Ticks / TimeSpan.TicksPerSecond)))
         If resultTimeAbs > 0 Then
             ddItemLabelStop.ForeColor = Color.Black
             strTime = ""

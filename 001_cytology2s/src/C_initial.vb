@@ -300,7 +300,7 @@ Public Class C_initial
         End If
 
         ' Must match the path used by Save.
-        Dim file As String = Form1.cytology2sDirectory & "\init.xml"
+        Dim file As String = Form1.cytology2sDirectory & "\" & Form1.INITXMLFILE
         If System.IO.File.Exists(file) Then
             Dim xml As New System.Xml.Serialization.XmlSerializer(GetType(C_initial))
             Using f1 As New System.IO.FileStream(file, _
@@ -341,7 +341,7 @@ Public Class C_initial
     ''' exception is swallowed, so a failed save is silent and the caller cannot detect it.
     ''' </summary>
     Friend Sub Save(ByVal saveClass As C_initial)
-        Dim file As String = Form1.cytology2sDirectory & "\init.xml"
+        Dim file As String = Form1.cytology2sDirectory & "\" & Form1.INITXMLFILE
         Dim xml As New System.Xml.Serialization.XmlSerializer(GetType(C_initial))
 
         Try

@@ -37,7 +37,7 @@ Friend Class FormConvert
 					File.Copy(sPath, tmpbmp)
 					PictureBoxBmp.Image = Image.FromStream(New FileStream(tmpbmp, FileMode.Open, FileAccess.Read))
 				Catch ex As Exception
-					MessageBox.Show(Me, sPath & " が開けませんでした" & Chr(13) & Chr(10) & ex.Message, "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Error)
+					MessageBox.Show(Me, sPath & " が開けませんでした" & vbCrLf & ex.Message, "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Error)
 				End Try
 
 			Else
@@ -74,14 +74,14 @@ Friend Class FormConvert
 			name = TextName.Text
 		End If
 
-		sout = "Dim " & name & " As Integer(,) = New Integer(,) { _" & Chr(13) & Chr(10)
+		sout = "Dim " & name & " As Integer(,) = New Integer(,) { _" & vbCrLf
 
 		For y = 0 To h - 1
 			' Rows after the first start with a comma, so the list has no trailing comma.
 			If y = 0 Then
-				sout = sout & Chr(9) & "  {"
+				sout = sout & vbTab & "  {"
 			Else
-				sout = sout & Chr(9) & ", {"
+				sout = sout & vbTab & ", {"
 			End If
 
 			For x = 0 To w - 1
@@ -96,10 +96,10 @@ Friend Class FormConvert
 				End If
 			Next
 
-			sout = sout & "} _" & Chr(13) & Chr(10)
+			sout = sout & "} _" & vbCrLf
 		Next
 
-		sout = sout & "}" & Chr(13) & Chr(10)
+		sout = sout & "}" & vbCrLf
 
 		TextResult.Text = sout
 
@@ -134,7 +134,7 @@ Friend Class FormConvert
 
 		Dim logWriter As System.IO.StreamWriter
 
-		logWriter = New System.IO.StreamWriter(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt", True)
+		logWriter = New System.IO.StreamWriter(Form1.tmpDirectory & "\" & Form1.TMPFILELOG, True)
 
 		logWriter.WriteLine(tmpfilePath)
 
@@ -146,9 +146,9 @@ Friend Class FormConvert
 		Dim logReader As System.IO.StreamReader
 		Dim delfilepath As String
 
-		If File.Exists(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt") Then
+		If File.Exists(Form1.tmpDirectory & "\" & Form1.TMPFILELOG) Then
 
-			logReader = New System.IO.StreamReader(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt")
+			logReader = New System.IO.StreamReader(Form1.tmpDirectory & "\" & Form1.TMPFILELOG)
 
 			Do While logReader.Peek >= 0
 				delfilepath = logReader.ReadLine()
@@ -162,9 +162,9 @@ Friend Class FormConvert
 
 			logReader.Close()
 
-			If File.Exists(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt") Then
+			If File.Exists(Form1.tmpDirectory & "\" & Form1.TMPFILELOG) Then
 				' The log is removed only after every file it lists has been handled.
-				File.Delete(Form1.tmpDirectory & "\cytology2s_tmpfilelog.txt")
+				File.Delete(Form1.tmpDirectory & "\" & Form1.TMPFILELOG)
 			End If
 		End If
 	End Sub

@@ -328,7 +328,7 @@ Public Class C_timerTB
         Dim datestart As Long = Math.Floor(ddItemDatePickerStart.Value.Ticks / TimeSpan.TicksPerSecond / 86400) * 86400
         Dim timeStart As Long = ddItemTimePickerStart.Value.Ticks / TimeSpan.TicksPerSecond Mod 86400
         Dim timeResultStart As Long = datestart + timeStart
-        resultTimeAbs = timeResultStart - (Math.Floor((DateTime.Now.Ticks / TimeSpan.TicksPerSecond)))
+        resultTimeAbs = timeResultStart - Math.Floor(DateTime.Now.Ticks / TimeSpan.TicksPerSecond)
         If resultTimeAbs > 0 Then
             ddItemLabelStart.ForeColor = Color.Black
             strTime = ""
@@ -353,7 +353,7 @@ Public Class C_timerTB
         Dim datestop As Long = Math.Floor(ddItemDatePickerStop.Value.Ticks / TimeSpan.TicksPerSecond / 86400) * 86400
         Dim timeStop As Long = ddItemTimePickerStop.Value.Ticks / TimeSpan.TicksPerSecond Mod 86400
         Dim timeResultStop As Long = datestop + timeStop
-        resultTimeAbs = timeResultStop - (Math.Floor((DateTime.Now.Ticks / TimeSpan.TicksPerSecond)))
+        resultTimeAbs = timeResultStop - Math.Floor(DateTime.Now.Ticks / TimeSpan.TicksPerSecond)
         If resultTimeAbs > 0 Then
             ddItemLabelStop.ForeColor = Color.Black
             strTime = ""

@@ -378,7 +378,7 @@ Class C_webTab
 	Friend Function WebBrowserEquals(ByVal sender As Object) As Integer
 		'senderと一致するwebBrowserのindex.
 		Dim num As Integer = -1
-		Dim i As System.Int32
+		Dim i As Integer
 		For i = 0 To Length() - 1
 			If sender.Equals(Me.WebBrowser(i)) Then
 				num = i

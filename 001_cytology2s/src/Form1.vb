@@ -300,7 +300,7 @@ Public Class Form1
 				' ToolStripMenuItemUrlSelectUrl halves it again, so "a?x=1&y=2" is shown and
 				' navigated as typed.
 				toolStripMenuItem.Text = s1.Replace("&", "&&")
-				ToolStripMenuItemUrlSelect.DropDownItems.Add(CType(toolStripMenuItem, ToolStripItem))
+				ToolStripMenuItemUrlSelect.DropDownItems.Add(toolStripMenuItem)
 				'クリックイベントを設定
 				AddHandler toolStripMenuItem.Click, AddressOf ToolStripMenuItemUrlSelectUrl
 			End If
@@ -355,7 +355,7 @@ Public Class Form1
 				toolStripMenuItem = New ToolStripMenuItem()
 				toolStripMenuItem.Text = Path.GetFileName(s1).Replace("&", "&&")
 				toolStripMenuItem.Tag = s1
-				ToolStripMenuItemAddInSelect.DropDownItems.Add(CType(toolStripMenuItem, ToolStripItem))
+				ToolStripMenuItemAddInSelect.DropDownItems.Add(toolStripMenuItem)
 				'クリックイベントを設定
 				AddHandler toolStripMenuItem.Click, AddressOf ToolStripMenuItemaddinSelectAddIn
 			Next
@@ -541,27 +541,27 @@ Public Class Form1
 			Exit Sub
 		End If
         If renderEngine = 0 Then
-            webTab.ButtonBack(c).Enabled = (CType(webTab.WebBrowser(c), WebBrowser)).CanGoBack
-            webTab.ButtonForward(c).Enabled = (CType(webTab.WebBrowser(c), WebBrowser)).CanGoForward
-            webTab.TextUrl(c).Text = (CType(webTab.WebBrowser(c), WebBrowser)).Url.ToString()
+            webTab.ButtonBack(c).Enabled = CType(webTab.WebBrowser(c), WebBrowser).CanGoBack
+            webTab.ButtonForward(c).Enabled = CType(webTab.WebBrowser(c), WebBrowser).CanGoForward
+            webTab.TextUrl(c).Text = CType(webTab.WebBrowser(c), WebBrowser).Url.ToString()
             ' Five spaces are appended so Substring(0, 5) never throws on a short title. "Example
             ' Domain" becomes "Examp..", and an empty title becomes five spaces followed by "..".
-            webTab.TabPage(c).Text = ((CType(webTab.WebBrowser(c), WebBrowser)).DocumentTitle + "     ").Substring(0, 5) + ".."
+            webTab.TabPage(c).Text = (CType(webTab.WebBrowser(c), WebBrowser).DocumentTitle + "     ").Substring(0, 5) + ".."
         ElseIf renderEngine = 1 Then
-            webTab.ButtonBack(c).Enabled = (CType(webTab.WebBrowser(c), Gecko.GeckoWebBrowser)).CanGoBack
-            webTab.ButtonForward(c).Enabled = (CType(webTab.WebBrowser(c), Gecko.GeckoWebBrowser)).CanGoForward
-            webTab.TextUrl(c).Text = (CType(webTab.WebBrowser(c), Gecko.GeckoWebBrowser)).Url.ToString()
-            webTab.TabPage(c).Text = ((CType(webTab.WebBrowser(c), Gecko.GeckoWebBrowser)).DocumentTitle + "     ").Substring(0, 5) + ".."
+            webTab.ButtonBack(c).Enabled = CType(webTab.WebBrowser(c), Gecko.GeckoWebBrowser).CanGoBack
+            webTab.ButtonForward(c).Enabled = CType(webTab.WebBrowser(c), Gecko.GeckoWebBrowser).CanGoForward
+            webTab.TextUrl(c).Text = CType(webTab.WebBrowser(c), Gecko.GeckoWebBrowser).Url.ToString()
+            webTab.TabPage(c).Text = (CType(webTab.WebBrowser(c), Gecko.GeckoWebBrowser).DocumentTitle + "     ").Substring(0, 5) + ".."
         ElseIf renderEngine = 2 Then
-            webTab.ButtonBack(c).Enabled = (CType(webTab.WebBrowser(c), WebKit.WebKitBrowser)).CanGoBack
-            webTab.ButtonForward(c).Enabled = (CType(webTab.WebBrowser(c), WebKit.WebKitBrowser)).CanGoForward
+            webTab.ButtonBack(c).Enabled = CType(webTab.WebBrowser(c), WebKit.WebKitBrowser).CanGoBack
+            webTab.ButtonForward(c).Enabled = CType(webTab.WebBrowser(c), WebKit.WebKitBrowser).CanGoForward
             ' WebKit can report Url as Nothing; the URL box is then cleared.
-            If (CType(webTab.WebBrowser(c), WebKit.WebKitBrowser)).Url Is Nothing Then
+            If CType(webTab.WebBrowser(c), WebKit.WebKitBrowser).Url Is Nothing Then
                 webTab.TextUrl(c).Text = ""
             Else
-                webTab.TextUrl(c).Text = (CType(webTab.WebBrowser(c), WebKit.WebKitBrowser)).Url.ToString()
+                webTab.TextUrl(c).Text = CType(webTab.WebBrowser(c), WebKit.WebKitBrowser).Url.ToString()
             End If
-            webTab.TabPage(c).Text = ((CType(webTab.WebBrowser(c), WebKit.WebKitBrowser)).DocumentTitle + "     ").Substring(0, 5) + ".."
+            webTab.TabPage(c).Text = (CType(webTab.WebBrowser(c), WebKit.WebKitBrowser).DocumentTitle + "     ").Substring(0, 5) + ".."
         End If
         TabBrowser.Document___Completed()
 
@@ -701,13 +701,13 @@ Public Class Form1
 				' A zero adds nothing until a nonzero digit has been seen, so leading zeros are
 				' skipped. After that it shifts the value like any other digit, so "105" gives
 				' 105.
-				Case CType("0", Char)
+				Case "0"c
 					i += 1
 					If zeroCount <> 0 Then
 						zeroCount += 1
 						dX = dX * 10 + Double.Parse(c.ToString())
 					End If
-                Case CType("1", Char) To CType("9", Char)
+                Case "1"c To "9"c
 					i += 1
 					zeroCount += 1
 					dX = dX * 10 + Double.Parse(c.ToString())
@@ -736,8 +736,6 @@ Public Class Form1
 		' The stopwatch runs only across each Sleep and DoEvents, so time is counted in steps of
 		' about 10 ms. A num of 0 or less still runs one pass. If the flag is already False, the
 		' method returns at once.
-		Dim iTime As Integer = num
-
 		Dim stw As New System.Diagnostics.Stopwatch
 
 		Do While Me.stopwatchDoeventFlag = True
@@ -745,7 +743,7 @@ Public Class Form1
 			Application.DoEvents()
 			Threading.Thread.Sleep(10)
 			stw.Stop()
-			If stw.ElapsedMilliseconds > iTime Then
+			If stw.ElapsedMilliseconds > num Then
 				Exit Do
 			End If
 

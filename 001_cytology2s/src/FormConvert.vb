@@ -1,7 +1,6 @@
 Option Strict Off
 
 Imports System.IO
-Imports System.Type
 Imports System.Drawing
 Imports System.Windows.Forms
 Imports System.Threading
@@ -89,7 +88,7 @@ Friend Class FormConvert
 
 				' Bytes go out blue, green, red, and alpha is dropped, so a pure red pixel is
 				' written as &H0000FF.
-				sout = sout & "&H" & (col.B And 255).ToString("X2") & (col.G And 255).ToString("X2") & (col.R And 255).ToString("X2")
+				sout = sout & "&H" & col.B.ToString("X2") & col.G.ToString("X2") & col.R.ToString("X2")
 
 				If x <> w - 1 Then
 					sout = sout & ","

@@ -15,7 +15,7 @@ Public Class StdFunc
         'Find start point.
         For idx = 0 To length - 1
             Select Case s.Chars(idx)
-                Case " "c, Global.Microsoft.VisualBasic.ChrW(&H3000), Global.Microsoft.VisualBasic.ControlChars.Tab, Global.Microsoft.VisualBasic.ControlChars.Cr, Global.Microsoft.VisualBasic.ControlChars.Lf
+                Case " "c, ChrW(&H3000), ControlChars.Tab, ControlChars.Cr, ControlChars.Lf
                 Case Else
                     Exit For
             End Select
@@ -45,7 +45,7 @@ Public Class StdFunc
             Dim chCur As Char = s.Chars(idx)
 
             Select Case chCur
-                Case " "c, Global.Microsoft.VisualBasic.ChrW(&H3000), Global.Microsoft.VisualBasic.ControlChars.Tab, Global.Microsoft.VisualBasic.ControlChars.Cr, Global.Microsoft.VisualBasic.ControlChars.Lf
+                Case " "c, ChrW(&H3000), ControlChars.Tab, ControlChars.Cr, ControlChars.Lf
                     idx += 1
                     Continue While
                 Case "0"c
@@ -231,8 +231,7 @@ Public Class StdFunc
     Public Function FileRead(ByVal filepath As String) As String
 
         Try
-            Dim str As String = System.IO.File.ReadAllText(filepath)
-            Return str
+            Return System.IO.File.ReadAllText(filepath)
         Catch ex As Exception
             Return Nothing
         End Try
@@ -242,8 +241,7 @@ Public Class StdFunc
     Public Function FileRead(ByVal filepath As String, ByVal encode As String) As String
 
         Try
-            Dim str As String = System.IO.File.ReadAllText(filepath, strToEncode(encode))
-            Return str
+            Return System.IO.File.ReadAllText(filepath, strToEncode(encode))
         Catch ex As Exception
             Return Nothing
         End Try
@@ -253,8 +251,7 @@ Public Class StdFunc
     Public Function FileRead(ByVal filepath As String, ByVal encode As System.Text.Encoding) As String
 
         Try
-            Dim str As String = System.IO.File.ReadAllText(filepath, encode)
-            Return str
+            Return System.IO.File.ReadAllText(filepath, encode)
         Catch ex As Exception
             Return Nothing
         End Try
@@ -264,8 +261,7 @@ Public Class StdFunc
     Public Function FileReadLines(ByVal filepath As String) As String()
 
         Try
-            Dim fileData() As String = System.IO.File.ReadAllLines(filepath)
-            Return fileData
+            Return System.IO.File.ReadAllLines(filepath)
         Catch ex As Exception
             Return Nothing
         End Try
@@ -275,8 +271,7 @@ Public Class StdFunc
     Public Function FileReadLines(ByVal filepath As String, ByVal encode As String) As String()
 
         Try
-            Dim fileData() As String = System.IO.File.ReadAllLines(filepath, strToEncode(encode))
-            Return fileData
+            Return System.IO.File.ReadAllLines(filepath, strToEncode(encode))
         Catch ex As Exception
             Return Nothing
         End Try
@@ -286,8 +281,7 @@ Public Class StdFunc
     Public Function FileReadLines(ByVal filepath As String, ByVal encode As System.Text.Encoding) As String()
 
         Try
-            Dim fileData() As String = System.IO.File.ReadAllLines(filepath, encode)
-            Return fileData
+            Return System.IO.File.ReadAllLines(filepath, encode)
         Catch ex As Exception
             Return Nothing
         End Try

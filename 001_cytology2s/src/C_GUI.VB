@@ -55,7 +55,7 @@ Public Class C_strPanelTB
         strPanelNameLength = Form1.initial.e_strPanelName.Length
     End Sub
     Private Sub ddButtonExit_Click()
-        If MessageBox.Show("文字送信メニューを閉じますか?", "サイトロジー2S", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
+        If MessageBox.Show("文字送信メニューを閉じますか?", Form1.APPNAME, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
             For i As Integer = 0 To strPanelNameLength - 1
                 RemoveHandler strButton(i).Click, AddressOf strButton_Click
             Next
@@ -301,7 +301,7 @@ Public Class C_timerTB
         timer01.Enabled = True
     End Sub
     Private Sub ddButtonExit_Click()
-        If MessageBox.Show("タイマーを終了しますか?", "サイトロジー2S", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
+        If MessageBox.Show("タイマーを終了しますか?", Form1.APPNAME, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
             RemoveHandler ddbuttonExit.Click, ddButtonExitEventHandler
             timer01.Enabled = False
             RemoveHandler timer01.Tick, timer01EventHandler
@@ -430,7 +430,7 @@ Public Class C_VersionCheck
                 If aryResult(0) <> "0" Then 'NEW VERSION EXIST
                     If MessageBox.Show(Form1, "サイトロジー2Sの新しいバージョンが見つかりました。" _
                                        + "バージョンアップしますか?" _
-                                       , "サイトロジー2S", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
+                                       , Form1.APPNAME, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                         'VERSION UP
                         Dim vckPath As String = System.IO.Path.Combine(System.IO.Directory.GetCurrentDirectory(), "vck.exe")
                         Process.Start(vckPath, "currentversion=" + Application.ProductVersion + " " _
@@ -449,7 +449,7 @@ Public Class C_VersionCheck
                 Else
                     If mode = 1 Then
                         MessageBox.Show(Form1, "現在のバージョンは最新です。" _
-                                       , "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                       , Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
 
                 End If
@@ -457,13 +457,13 @@ Public Class C_VersionCheck
             Catch ex As Exception 'NETWORK CONNECTION ERROR
                 If mode = 1 Then
                     MessageBox.Show(Form1, "最新バージョン情報は取得できませんでした。しばらく時間を置いてからお試しください。" _
-                                   , "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                   , Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             End Try
         Else 'NO NETWORK 
             If mode = 1 Then
                 MessageBox.Show(Form1, "最新バージョンを確認するにはインターネットに接続されている必要があります。" _
-                               , "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                               , Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         End If
     End Sub

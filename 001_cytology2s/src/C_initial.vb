@@ -287,7 +287,7 @@ Public Class C_initial
            My.Computer.Keyboard.AltKeyDown Then
 
             If MessageBox.Show(Form1, "Shift+Ctrl+Altで起動されました。設定を初期化しますか?" & vbNewLine & "この処理でアドインプログラムとURLリストは削除されません。", _
-                               "サイトロジー2S", _
+                               Form1.APPNAME, _
                                MessageBoxButtons.YesNo, _
                                MessageBoxIcon.Information, _
                                MessageBoxDefaultButton.Button2) = DialogResult.Yes Then

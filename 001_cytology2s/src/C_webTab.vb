@@ -494,7 +494,7 @@ Class C_webTab
 				' Embedded quotes become %22 so they cannot close that argument early.
 				System.Diagnostics.Process.Start(Form1.initial.settingExternalWebBrowser, """" & statusUrl.Replace("""", "%22") & """")
 			Catch ex As Exception
-				If MessageBox.Show(Form1, "Ctrlキーを押しながらの外部リンククリックで、指定のブラウザが開けませんでした。" & "IEで開きますか?", "サイトロジー2S", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+				If MessageBox.Show(Form1, "Ctrlキーを押しながらの外部リンククリックで、指定のブラウザが開けませんでした。" & "IEで開きますか?", Form1.APPNAME, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
 					e.Cancel = False
 				End If
 			End Try

@@ -36,11 +36,11 @@ Friend Class FormConvert
 					File.Copy(sPath, tmpbmp)
 					PictureBoxBmp.Image = Image.FromStream(New FileStream(tmpbmp, FileMode.Open, FileAccess.Read))
 				Catch ex As Exception
-					MessageBox.Show(Me, sPath & " が開けませんでした" & vbCrLf & ex.Message, "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Error)
+					MessageBox.Show(Me, sPath & " が開けませんでした" & vbCrLf & ex.Message, Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
 				End Try
 
 			Else
-				MessageBox.Show(Me, sPath & " が見つかりません", "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Error)
+				MessageBox.Show(Me, sPath & " が見つかりません", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
 			End If
 		End If
 	End Sub
@@ -108,7 +108,7 @@ Friend Class FormConvert
 		' Nothing is copied while the result holds three characters or fewer.
 		If TextResult.TextLength > 3 Then
 			Clipboard.SetText(TextResult.Text)
-			MessageBox.Show(Me, "コピーしました", "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Information)
+			MessageBox.Show(Me, "コピーしました", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
 		End If
 	End Sub
 

@@ -328,7 +328,7 @@ Public Class FormHtml
         ' Nothing is copied before a tree node has been chosen: Clipboard.SetText throws on an empty string.
         If TextResult.TextLength = 0 Then Exit Sub
         Clipboard.SetText(TextResult.Text)
-        MessageBox.Show(Me, "クリップボードへコピーしました" & vbCrLf & vbCrLf & TextResult.Text, "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(Me, "クリップボードへコピーしました" & vbCrLf & vbCrLf & TextResult.Text, Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect

@@ -46,7 +46,7 @@ Public Class FormSetting
         ' The argument is inverted because a ticked box means composition off. settingDwm is
         ' stored only when the change succeeds.
         If dwm.ControlAero(Not CheckDwm.Checked) = False Then
-            MessageBox.Show(Me, "WindowsAero(デスクトップコンポジション)の変更はできませんでした", "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(Me, "WindowsAero(デスクトップコンポジション)の変更はできませんでした", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Form1.initial.settingDwm = CheckDwm.Checked
         End If
@@ -113,7 +113,7 @@ Public Class FormSetting
 
     '「ガベージコレクションの実行」ボタン
     Private Sub ButtonGarbageCollection_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonGarbageCollection.Click
-        If MessageBox.Show(Me, "ガベージコレクトを実行しますか?", "サイトロジー2S", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.OK Then
+        If MessageBox.Show(Me, "ガベージコレクトを実行しますか?", Form1.APPNAME, MessageBoxButtons.OKCancel, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.OK Then
             Exit Sub
         End If
         GC.Collect(0)
@@ -219,7 +219,7 @@ Public Class FormSetting
                 Form1.initial.settingExternalWebBrowser = file
                 LabelExternalWebBrowserName.Text = file
             Else
-                MessageBox.Show(Me, file & " が見つかりません", "サイトロジー2S", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(Me, file & " が見つかりません", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End If
     End Sub
